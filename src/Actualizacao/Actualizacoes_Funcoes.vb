@@ -141,7 +141,7 @@ Namespace Actualizacao
 
             FazTextoSQL = Replace(FazTextoSQL, "'", "' + char(39) + '")
             FazTextoSQL = Replace(FazTextoSQL, """", "' + char(34) + '")
-            FazTextoSQL = Replace(FazTextoSQL, vbCrLf, "' + char(10) + char(13) + '")
+            FazTextoSQL = Replace(FazTextoSQL, vbCrLf, "' + char(13) + char(10) + '")
 
         End Function
 

@@ -223,7 +223,7 @@ Namespace Actualizacao
         ''' Replaces D_EscolasPrivadoMISI with its newer layout and refills it. It only acts when
         ''' the table exists and still lacks the Codigo column.
         ''' </summary>
-        Public Shared Sub VerificaTabelaEscolasPrivadasMISI(ByVal VersaoWeb As Boolean)
+        Public Shared Sub VerificaTabelaEscolasPrivadasMISI(ByVal VersaoWeb As Boolean, ByVal CaminhoSite As String)
             ''Modifica a tabela D_EscolasPrivadoMISI
             If Actualizacoes_Funcoes.VerificaExisteTabela("D_EscolasPrivadoMISI") Then
                 ' After the table is recreated it has a Codigo column, so every later call skips
@@ -232,7 +232,7 @@ Namespace Actualizacao
                     Dim cmdText As String = ""
                     ' The drop has to come before the CREATE because both use the same name. All
                     ' existing rows are lost here, and the table stays empty until
-                    ' ColocaEscolasPrivadasNaTabela refills it.
+                    ' ColocaEscolasPrivadasMISI refills it.
                     cmdText = "DROP TABLE D_EscolasPrivadoMISI"
 
                     Actualizacoes_Funcoes.ExecuteSQL(QuabeTro.SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, cmdText)
@@ -243,14 +243,14 @@ Namespace Actualizacao
                     Actualizacoes_Funcoes.ExecuteSQL(QuabeTro.SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, cmdText)
 
                     ' The refill must follow the CREATE, since it writes into the new layout.
-                    Actualizacoes_Scripts_EscolasPrivadas.ColocaEscolasPrivadasNaTabela()
+                    Actualizacoes_Excel.ColocaEscolasPrivadasMISI(VersaoWeb, CaminhoSite)
                 End If
             End If
         End Sub
 
-        Public Shared Sub PreencheTabelaCursosCEF_EFA_Prof(ByVal VersaoWeb As Boolean)
+        Public Shared Sub PreencheTabelaCursosCEF_EFA_Prof(ByVal VersaoWeb As Boolean, ByVal CaminhoSite As String)
 
-            Actualizacoes_Scripts_CursosCEFEFAPROF.CriaCursos_CEF_EFA_PROF()
+            Actualizacoes_Excel.ColocaCursosCEF_EFA_Prof_MISI(VersaoWeb, CaminhoSite)
 
         End Sub
 
@@ -749,7 +749,7 @@ Namespace Actualizacao
 
                 str = InovarMais.Core.EmbeddedResourceLoader.LoadEmbeddedText("NovasFreguesias_InovarPessoal.csv")
                 ' Lines are split on CR alone. With CRLF line endings, every line after the first
-                ' starts with an LF, which is why the LF is stripped from the name further down.
+                ' starts with an LF, which is why the LF is stripped from the fields further down.
                 For Each s As String In str.Split(vbCr)
                     ' Trim removes only spaces, so a blank line is skipped here. A line holding
                     ' just an LF passes this check and is dropped by the field-count test instead.
@@ -758,9 +758,8 @@ Namespace Actualizacao
                     ' Lines with no ";" give a single field and are skipped.
                     If ArrayStr.Length > 1 Then
                         Try
-                            CodFreg = ArrayStr(0)
-                            ' The name has stray LF and CR removed and is trimmed. The code is
-                            ' taken as it stands apart from quote doubling.
+                            CodFreg = Trim(Replace(Replace(ArrayStr(0), vbLf, ""), vbCr, ""))
+                            ' The code and the name have stray LF and CR removed and are trimmed.
                             NomeFreguesia = Trim(Replace(Replace(ArrayStr(1), vbLf, ""), vbCr, ""))
                             ' A line whose code is blank adds nothing.
                             If Trim(CodFreg) = "" Then Continue For

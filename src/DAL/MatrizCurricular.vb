@@ -9,16 +9,6 @@ Imports System.Web
 Imports System.Xml.Serialization
 
 Namespace DAL
-	''' <summary>
-	''' Strongly-typed collection for the MatrizCurricular class.
-	''' </summary>
-    <Serializable()> _
-	Public Class MatrizCurricularCollection
-        Inherits ActiveList(Of MatrizCurricular, MatrizCurricularCollection)
-		Public Sub New()
-		End Sub
-		
-	End Class
 
 	''' <summary>
 	''' This is an ActiveRecord class which wraps the C_MatrizCurricular table.
