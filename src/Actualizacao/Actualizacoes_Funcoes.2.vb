@@ -198,7 +198,7 @@ Namespace Actualizacao
                     SQL &= "UPDATE M_Matricula SET NumeroOrdemTurma =" & DataRows.Try(identRows(0), "NumeroProcesso", 0) & " WHERE PK_Matricula = " & matId & "; "
                 End If
             Next
-            ExecuteSQL(ConnString.SubsonicProviderHelpers.Recorrente, SQL)
+            If SQL <> "" Then ExecuteSQL(ConnString.SubsonicProviderHelpers.Recorrente, SQL)
         End Sub
 
         Public Shared Sub CorrigeHabilitacoes()

@@ -239,9 +239,10 @@ Namespace Actualizacao
 
                 Select Case NomeTabela
 
-                    ' The two image tables are created through the Imagens connection. The other
-                    ' tables use Recorrente.
+                    ' The two image tables are checked for and created through the Imagens
+                    ' connection. The other tables use Recorrente.
                     Case "DocumentosSumariosRecorrente"
+                        If AtualizacaoAnexosEmailsEnviados.VerificaExisteTabela(NomeTabela) Then Exit Sub
 
                         Query = "CREATE TABLE [dbo].[" & NomeTabela & "] (PK_DocumentoSumarioProfissional INT IDENTITY PRIMARY KEY, FK_Sumario INT NULL, NomeFicheiro VARCHAR(255) NULL, Descricao VARCHAR(500) NULL, Documento IMAGE NULL, CreatedOn DATETIME NULL, CreatedBy VARCHAR(50) NULL, ModifiedOn DATETIME NULL, ModifiedBy VARCHAR(50) NULL)"
 
@@ -249,6 +250,7 @@ Namespace Actualizacao
 
 
                     Case "LogotiposRelatoriosRecorrente"
+                        If AtualizacaoAnexosEmailsEnviados.VerificaExisteTabela(NomeTabela) Then Exit Sub
 
                         Query = "CREATE TABLE [dbo].[" & NomeTabela & "] (PK_LogotipoRelatorioProfissional INT IDENTITY PRIMARY KEY, FK_Escola INT NULL, LogotipoEscola IMAGE NULL, LogotipoMinisterio IMAGE NULL, LogotipoMinisterioTrabalho IMAGE NULL, LogotipoFundoSocialEuropeu IMAGE NULL, LogotipoEscolaDireita BIT NULL, CreatedOn DATETIME NULL, CreatedBy VARCHAR(50) NULL, ModifiedOn DATETIME NULL, ModifiedBy VARCHAR(50) NULL)"
 

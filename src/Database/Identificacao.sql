@@ -1,0 +1,211 @@
+-- Identificacao database (provider SubSonicProviderIdentificacao, connection Ident): base schema before ActualizacaoService.FazActualizacoes
+CREATE TABLE [dbo].[D_EquivEscalaoSIGE3] (
+    [PK_EquivEscalaoSIGE3] INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [FK_Escola] INT NULL,
+    [AnoLectivo] INT NULL,
+    [IDEscalaoNormalSIGE3] INT NULL,
+    [EscalaoNormalSIGE3] VARCHAR(50) NULL,
+    [CreatedOn] DATETIME NULL,
+    [CreatedBy] VARCHAR(50) NULL,
+    [ModifiedOn] DATETIME NULL,
+    [ModifiedBy] VARCHAR(50) NULL
+)
+GO
+CREATE TABLE [dbo].[D_EquivEscalaoSIGE3Escaloes] (
+    [PK_EquivEscalaoSIGE3Escaloes] INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [FK_EquivEscalaoSIGE3] INT NULL,
+    [EscalaoInovar] VARCHAR(50) NULL,
+    [IDEscalaoSIGE3] INT NULL,
+    [EscalaoSIGE3] VARCHAR(50) NULL,
+    [CreatedOn] DATETIME NULL,
+    [CreatedBy] VARCHAR(50) NULL,
+    [ModifiedOn] DATETIME NULL,
+    [ModifiedBy] VARCHAR(50) NULL
+)
+GO
+CREATE TABLE [dbo].[D_EscolasAgrupamento] (
+    [PK_EscolaAgrupamento] INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [CodigoEscola] VARCHAR(50) NULL,
+    [CodigoEscolaMISI] VARCHAR(50) NULL,
+    [NomeEscola] VARCHAR(255) NULL,
+    [FK_Escola] INT NULL,
+    [FK_EscolaSede] INT NULL,
+    [CreatedOn] DATETIME NULL,
+    [CreatedBy] VARCHAR(50) NULL,
+    [ModifiedOn] DATETIME NULL,
+    [ModifiedBy] VARCHAR(50) NULL,
+    [NumMinutosUmTempoLectivo_unused] FLOAT NULL,
+    [Activa] BIT NULL,
+    [RegistoAutomatico] BIT NULL,
+    [Sigla] VARCHAR(50) NULL
+)
+GO
+CREATE TABLE [dbo].[D_LigacaoUtilizadorProfessor] (
+    [PK_LigacaoUtilizadorProfessor] INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [FK_Utilizador] INT NOT NULL,
+    [FK_Professor] INT NOT NULL
+)
+GO
+CREATE TABLE [dbo].[D_Professor] (
+    [PK_Professor] INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [Nome] VARCHAR(255) NULL,
+    [NomeReduzido] VARCHAR(50) NULL,
+    [NumeroContribuinte] VARCHAR(50) NULL,
+    [Email] VARCHAR(255) NULL,
+    [Apagado] BIT NULL,
+    [Telefone] VARCHAR(50) NULL,
+    [FK_Escola] INT NULL,
+    [CreatedOn] DATETIME NULL,
+    [CreatedBy] VARCHAR(50) NULL,
+    [ModifiedOn] DATETIME NULL,
+    [ModifiedBy] VARCHAR(50) NULL,
+    [FK_Pessoal] INT NULL,
+    [ProfessorExternoEscola] BIT NULL,
+    [NumID] VARCHAR(255) NULL
+)
+GO
+CREATE TABLE [dbo].[D_TipoVacina] (
+    [PK_TipoVacina] INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [Vacina] VARCHAR(255) NULL,
+    [Obrigatoria] BIT NULL,
+    [ID_Utilizador] INT NULL,
+    [ID_Posto] INT NULL,
+    [Data_Hora_Alt] DATETIME NULL
+)
+GO
+CREATE TABLE [dbo].[E_EmailApagado] (
+    [PK_EmailApagado] INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [FK_EmailEnviado] INT NULL
+)
+GO
+CREATE TABLE [dbo].[E_EmailEnviado] (
+    [PK_EmailEnviado] INT IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+GO
+CREATE TABLE [dbo].[H_Sala] (
+    [PK_Sala] INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [Abreviatura] VARCHAR(50) NULL,
+    [CreatedOn] DATETIME NULL,
+    [CreatedBy] VARCHAR(50) NULL,
+    [ModifiedOn] DATETIME NULL,
+    [ModifiedBy] VARCHAR(50) NULL
+)
+GO
+CREATE TABLE [dbo].[I_IdentAluno] (
+    [PK_IdentAluno] INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [NOME] VARCHAR(255) NULL,
+    [PAI] VARCHAR(255) NULL,
+    [MAE] VARCHAR(255) NULL,
+    [SEXO] VARCHAR(1) NULL,
+    [NASCIMENTO] DATETIME NULL,
+    [BI] INT NULL,
+    [DATA_BI] DATETIME NULL,
+    [RESIDENCIA] VARCHAR(255) NULL,
+    [TELEFONE1] VARCHAR(20) NULL,
+    [TELEFONE2] VARCHAR(15) NULL,
+    [TELEFONE3] VARCHAR(15) NULL,
+    [FAX] VARCHAR(15) NULL,
+    [EMAIL] VARCHAR(500) NULL,
+    [Deslocado] BIT NULL,
+    [Tempo_Percurso] INT NULL,
+    [N_BENEF] VARCHAR(20) NULL,
+    [FOTOGRAFIA] BIT NULL,
+    [ID_Servico_Social] INT NULL,
+    [ID_Naturalidade] INT NULL,
+    [ID_Nacionalidade] INT NULL,
+    [ID_Codigo_Postal] INT NULL,
+    [Codigo_deficiencia] INT NULL,
+    [Codigo_transporte] INT NULL,
+    [Codigo_Nivel_Pai] INT NULL,
+    [Codigo_Nivel_Mae] INT NULL,
+    [Codigo_Socio_Pai] INT NULL,
+    [Codigo_Socio_Mae] INT NULL,
+    [ID_Utilizador] INT NULL,
+    [ID_Posto] INT NULL,
+    [Data_Alt] DATETIME NULL,
+    [Hora_Alt] DATETIME NULL,
+    [ID_GrupoCultural] INT NULL,
+    [ID_NaturalidadePais] INT NULL,
+    [Observ] VARCHAR(8000) NULL,
+    [Telemovel] VARCHAR(15) NULL,
+    [ID_Arquivo] INT NULL,
+    [Codigo_Prof_Pai] INT NULL,
+    [Codigo_Prof_Mae] INT NULL,
+    [Passaporte] VARCHAR(20) NULL,
+    [Cedula] VARCHAR(20) NULL,
+    [NElementosAgregado] INT NULL,
+    [NFiscal] INT NULL,
+    [NFiscalPAI] INT NULL,
+    [NFiscalMAE] INT NULL,
+    [ID_Nacionalidade_Pai] INT NULL,
+    [ID_Nacionalidade_Mae] INT NULL,
+    [ID_Freguesia_Residencia] INT NULL,
+    [ID_SituacaoEmp_Pai] INT NULL,
+    [ID_SituacaoEmp_Mae] INT NULL,
+    [ID_Naturalidade_Mae] INT NULL,
+    [ID_Naturalidade_Pai] INT NULL,
+    [Falecido_Pai] BIT NULL,
+    [Falecido_Mae] BIT NULL,
+    [SubsidioEntidade] INT NULL,
+    [SubsidioNumero] VARCHAR(20) NULL,
+    [NIB] VARCHAR(21) NULL,
+    [EMAIL_Pai] VARCHAR(500) NULL,
+    [EMAIL_Mae] VARCHAR(500) NULL,
+    [Telemovel_Pai] VARCHAR(15) NULL,
+    [Telemovel_Mae] VARCHAR(15) NULL,
+    [ID_TipoDocIdent] INT NULL,
+    [NArquivoMorto] VARCHAR(20) NULL,
+    [OutroDocIdent] VARCHAR(32) NULL,
+    [NumeroProcesso] INT NULL,
+    [FK_Escola] INT NULL,
+    [BoletimVacinasActualizado] BIT NULL,
+    [DataProximaVacina] DATETIME NULL,
+    [ValidadeDocIdent] DATETIME NULL,
+    [EntidadeEmpregadoraPai] VARCHAR(255) NULL,
+    [EntidadeEmpregadoraMae] VARCHAR(255) NULL,
+    [IBAN] VARCHAR(50) NULL,
+    [SWIFT_BIC] VARCHAR(50) NULL,
+    [ID_Freguesia_Residencia_Antiga] INT NULL,
+    [FK_Provincia] INT NULL,
+    [FK_Municipio] INT NULL,
+    [FK_Comuna] INT NULL,
+    [FK_ProvinciaResidencia] INT NULL,
+    [FK_MunicipioResidencia] INT NULL,
+    [FK_ComunaResidencia] INT NULL,
+    [NomeAbreviado] VARCHAR(1000) NULL,
+    [NumIDAngola] VARCHAR(250) NULL,
+    [Residencia2] VARCHAR(250) NULL,
+    [NumIDAngolaPai] VARCHAR(250) NULL,
+    [NumIDAngolaMae] VARCHAR(250) NULL,
+    [CreatedOn] DATETIME NULL,
+    [CreatedBy] VARCHAR(255) NULL,
+    [ModifiedOn] DATETIME NULL,
+    [ModifiedBy] VARCHAR(255) NULL,
+    [DeletedOn] DATETIME NULL,
+    [DeletedBy] VARCHAR(255) NULL,
+    [ApelidoDoAluno] VARCHAR(255) NULL,
+    [MoradaPai] VARCHAR(8000) NULL,
+    [MoradaMae] VARCHAR(8000) NULL,
+    [CP4Pai] VARCHAR(8000) NULL,
+    [CP4Mae] VARCHAR(8000) NULL,
+    [CP3Pai] VARCHAR(8000) NULL,
+    [CP3Mae] VARCHAR(8000) NULL,
+    [CPLocalidadePai] VARCHAR(8000) NULL,
+    [CPLocalidadeMae] VARCHAR(8000) NULL,
+    [NumSigo] VARCHAR(500) NULL,
+    [FK_ProvinciaPai] INT NULL,
+    [FK_ProvinciaMae] INT NULL,
+    [FK_MunicipioPai] INT NULL,
+    [FK_MunicipioMae] INT NULL,
+    [FK_ComunaPai] INT NULL,
+    [FK_ComunaMae] INT NULL,
+    [DataNascimento_Pai] DATETIME NULL,
+    [DataNascimento_Mae] DATETIME NULL,
+    [DocIdent_Pai] VARCHAR(32) NULL,
+    [DocIdent_Mae] VARCHAR(32) NULL,
+    [SexoPai] VARCHAR(10) NULL,
+    [SexoMae] VARCHAR(10) NULL,
+    [IdTipoDocPai] INT NULL,
+    [IdTipoDocMae] INT NULL
+)
+GO
