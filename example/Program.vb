@@ -7,7 +7,7 @@ Imports QuabeTro.SubSonicHelper.ConnString
 ''' Does the host's part: creates the three databases from src/Database when they are empty, runs
 ''' the web update and prints its errors, then saves a course through the DAL and reads it back.
 ''' </summary>
-Module Program
+Public Module Program
 
     Function Main(ByVal args() As String) As Integer
         Dim schemaFolder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database")
@@ -37,7 +37,7 @@ Module Program
     End Function
 
     ''' <summary>Runs a schema script, batch by batch (split on GO lines), when the database has no tables yet.</summary>
-    Sub ApplySchema(ByVal connectionString As String, ByVal file As String)
+    Public Sub ApplySchema(ByVal connectionString As String, ByVal file As String)
         Using cnn As New SqlConnection(connectionString)
             cnn.Open()
             Dim tables As Integer = CInt(New SqlCommand("SELECT COUNT(*) FROM INFORMATION_SCHEMA.TABLES", cnn).ExecuteScalar())
