@@ -11,42 +11,21 @@ Namespace SubSonic
 
     Public Enum TableType
         Table
-        View
     End Enum
 
     Public Enum Comparison
         Equals
-        NotEquals
-        GreaterThan
-        GreaterOrEquals
-        LessThan
-        LessOrEquals
-        [Like]
-        [Is]
-        [IsNot]
     End Enum
 
-    ''' <summary>One condition of a list load: column, comparison and value.</summary>
+    ''' <summary>One condition of a list load: the column equals the value.</summary>
     Public Class Where
         Public ColumnName As String
         Public Comparison As Comparison = Comparison.Equals
         Public ParameterValue As Object
 
         Friend Function ToSql(ByVal parameterName As String) As String
-            If ParameterValue Is Nothing OrElse ParameterValue Is DBNull.Value Then
-                Return "[" & ColumnName & "] IS " & If(Comparison = Comparison.NotEquals OrElse Comparison = Comparison.IsNot, "NOT ", "") & "NULL"
-            End If
-            Dim op As String
-            Select Case Comparison
-                Case Comparison.NotEquals, Comparison.IsNot : op = "<>"
-                Case Comparison.GreaterThan : op = ">"
-                Case Comparison.GreaterOrEquals : op = ">="
-                Case Comparison.LessThan : op = "<"
-                Case Comparison.LessOrEquals : op = "<="
-                Case Comparison.Like : op = "LIKE"
-                Case Else : op = "="
-            End Select
-            Return "[" & ColumnName & "] " & op & " " & parameterName
+            If ParameterValue Is Nothing OrElse ParameterValue Is DBNull.Value Then Return "[" & ColumnName & "] IS NULL"
+            Return "[" & ColumnName & "] = " & parameterName
         End Function
     End Class
 
@@ -260,7 +239,6 @@ Namespace SubSonic
         Protected Shared BaseSchema As TableSchema.Table
         Private ReadOnly values As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         Private _isNew As Boolean = True
-        Private _isLoaded As Boolean
 
         Protected Shared ReadOnly Property IsSchemaInitialized() As Boolean
             Get
@@ -284,17 +262,11 @@ Namespace SubSonic
             End Set
         End Property
 
-        Public ReadOnly Property IsLoaded() As Boolean
-            Get
-                Return _isLoaded
-            End Get
-        End Property
-
         Public Sub MarkNew()
             _isNew = True
         End Sub
 
-        Public Sub MarkOld()
+        Friend Sub MarkOld()
             _isNew = False
         End Sub
 
@@ -346,7 +318,6 @@ Namespace SubSonic
             For Each column As DataColumn In row.Table.Columns
                 values(column.ColumnName) = If(row.IsNull(column), Nothing, row(column))
             Next
-            _isLoaded = True
             MarkOld()
         End Sub
 
@@ -418,11 +389,7 @@ Namespace SubSonic
         Protected wheres As New List(Of Where)
 
         Public Function Where(ByVal columnName As String, ByVal value As Object) As TList
-            Return Where(columnName, Comparison.Equals, value)
-        End Function
-
-        Public Function Where(ByVal columnName As String, ByVal comparison As Comparison, ByVal value As Object) As TList
-            wheres.Add(New Where With {.ColumnName = columnName, .Comparison = comparison, .ParameterValue = value})
+            wheres.Add(New Where With {.ColumnName = columnName, .ParameterValue = value})
             Return CType(Me, TList)
         End Function
 
@@ -547,7 +514,7 @@ Namespace SubSonic
         End Function
     End Class
 
-    Public Module Conversion
+    Friend Module Conversion
         ''' <summary>A value converted to the .NET type of a DbType; Nothing gives that type's zero value.</summary>
         Friend Function ConvertTo(ByVal value As Object, ByVal type As DbType) As Object
             Select Case type
