@@ -157,9 +157,10 @@ Namespace Actualizacao
                 Next
             Next
 
+            ' Read again, so the check below sees the codes as renumbered above.
+            dsProfissoes = Actualizacoes_Funcoes.GetDataSet(SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, "SELECT CodProf FROM D_ProfissaoMISI ")
+
             For Each row As System.Data.DataRow In dsProfTmp.Tables(0).Rows
-                ' This check uses the codes as loaded before the renumbering above, not the codes
-                ' written by those updates.
                 Dim laRows() As DataRow = dsProfissoes.Tables(0).Select("CodProf = '" & CType(row.Item("CodProf"), String) & "'")
 
                 If laRows.Length = 0 Then
