@@ -202,7 +202,7 @@ Namespace SubSonic
         End Function
     End Class
 
-    Public Class QueryParameter
+    Friend Class QueryParameter
         Public Name As String
         Public Value As Object
         Public DataType As DbType
@@ -212,14 +212,14 @@ Namespace SubSonic
     Public Class QueryCommand
         Public CommandSql As String
         Public ProviderName As String
-        Public Parameters As New List(Of QueryParameter)
+        Friend Parameters As New List(Of QueryParameter)
 
         Public Sub New(ByVal sql As String, ByVal providerName As String)
             CommandSql = sql
             Me.ProviderName = providerName
         End Sub
 
-        Public Sub AddParameter(ByVal name As String, ByVal value As Object, ByVal dataType As DbType)
+        Friend Sub AddParameter(ByVal name As String, ByVal value As Object, ByVal dataType As DbType)
             Parameters.Add(New QueryParameter With {.Name = name, .Value = value, .DataType = dataType})
         End Sub
     End Class

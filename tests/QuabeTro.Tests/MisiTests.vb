@@ -23,10 +23,6 @@ Public Class MisiTests
         Return InovarMais.Core.SQL.Q(If(connectionString, SubsonicProviderHelpers.Recorrente), sql).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).ToArray()
     End Function
 
-    Private Shared Function Conta(ByVal tabela As String) As Integer
-        Return CInt(StandInFixture.Scalar("SELECT COUNT(*) FROM " & tabela))
-    End Function
-
     Private Shared Sub Curso(ByVal pk As Integer, ByVal nome As String)
         X("SET IDENTITY_INSERT C_Curso ON; INSERT INTO C_Curso (PK_Curso, Nome, FK_SistemaEnsino, FK_NivelEnsino, FK_TipoAvaliacao, FK_TipologiaCurso, FK_AreaFormacao) VALUES (" & pk & ", '" & nome & "', 2, 5, 1, 1, 1); SET IDENTITY_INSERT C_Curso OFF")
     End Sub
@@ -113,7 +109,7 @@ Public Class MisiTests
         Actualizacoes_MISI.ColocaRegistosCursosENES()
         Actualizacoes_MISI.PreencheTabelaTipologiaEcola()
 
-        Assert.Equal(119, Conta("D_CursosENES"))
+        Assert.Equal(119, StandInFixture.Conta("D_CursosENES"))
         Assert.Equal({"755", "444"}, Linhas("SELECT CodigoENES FROM D_CursosENES WHERE FK_Curso = 5211 ORDER BY PK_CursoENES"))
         Assert.Equal({"5195", "5196"}, Linhas("SELECT FK_Curso FROM D_CursosENES WHERE CodigoENES = 'S25' ORDER BY FK_Curso"))
         Assert.Equal({"1|Escola Pública", "2|Escola Privada", "3|Escola no Estrangeiro"}, Linhas("SELECT CodigoMISI, Descricao FROM D_TipologiaEscolaMISI ORDER BY CodigoMISI"))
@@ -141,10 +137,10 @@ Public Class MisiTests
         Actualizacoes_MISI.VerificaClasseProfissaoNovosCodigos("99")
         Actualizacoes_MISI.VerificaProfissoesNovosCodigos("0112")
 
-        Assert.Equal(45, Conta("D_ClasseProfissaoMISI"))
+        Assert.Equal(45, StandInFixture.Conta("D_ClasseProfissaoMISI"))
         Assert.Equal({"1|23|Professores|23", "2|00|Sem classe|00"}, Linhas("SELECT PK_ClasseProfissaoMISI, CodClasseProf, Classe_Profissao, IDWinga FROM D_ClasseProfissaoMISI WHERE PK_ClasseProfissaoMISI <= 2"))
         Assert.Equal({"99|Outra|99"}, Linhas("SELECT CodClasseProf, Classe_Profissao, IDWinga FROM D_ClasseProfissaoMISI WHERE CodClasseProf = '99'"))
-        Assert.Equal(445, Conta("D_ProfissaoMISI"))
+        Assert.Equal(445, StandInFixture.Conta("D_ProfissaoMISI"))
         Assert.Equal({"1|0112|Oficiais do Exército (NE)|01|110|0110"}, Linhas("SELECT PK_ProfissaoMISI, CodProf, Profissao, Classe_id, IDWingaN, IDWingaT FROM D_ProfissaoMISI WHERE CodProf IN ('0110', '0112')"))
         Assert.Equal({"Técnicos das ciências físicas e químicas|31|3111|3111"}, Linhas("SELECT Profissao, Classe_id, IDWingaN, IDWingaT FROM D_ProfissaoMISI WHERE CodProf = '3111'"))
         Assert.False(Actualizacoes_Funcoes.VerificaExisteTabela("Tmp_Profissoes") OrElse Actualizacoes_Funcoes.VerificaExisteTabela("Tmp_ClassesProfissoes"))
@@ -202,12 +198,12 @@ Public Class MisiTests
         Actualizacoes_MISI.VerificaAgrupamentosMISI(170002, True, caminho)
         Actualizacoes_MISI.VerificaTabelaEscolasPrivadasMISI(True, caminho)
 
-        Assert.Equal(0, Conta("D_DisciplinasMISI") + Conta("D_CursosCEF_EFA_Prof_MEMISI"))
+        Assert.Equal(0, StandInFixture.Conta("D_DisciplinasMISI") + StandInFixture.Conta("D_CursosCEF_EFA_Prof_MEMISI"))
         Assert.Equal({"1234567|Escola Secundária de Camões"}, Linhas("SELECT Cod_Escola, Nome FROM D_EscolasMISI"))
         Assert.Equal({"170001|Agrupamento de Escolas de Camões"}, Linhas("SELECT Cod_Agrupamento, Nome_Agrupamento FROM D_AgrupamentosMISI"))
         ' The private-school table is rebuilt in its layout with Codigo, and stays empty without its workbook.
         Assert.True(Actualizacoes_Funcoes.VerificaExisteCampoTabela("D_EscolasPrivadoMISI", "Codigo"))
-        Assert.Equal(0, Conta("D_EscolasPrivadoMISI"))
+        Assert.Equal(0, StandInFixture.Conta("D_EscolasPrivadoMISI"))
     End Sub
 
     <Fact>

@@ -37,6 +37,11 @@ Public Class StandInFixture
         Return InovarMais.Core.SQL.Q(If(connectionString, SubsonicProviderHelpers.Recorrente), sql).Rows(0)(0)
     End Function
 
+    ''' <summary>The number of rows of a table of the main database.</summary>
+    Public Shared Function Conta(ByVal tabela As String) As Integer
+        Return CInt(Scalar("SELECT COUNT(*) FROM " & tabela))
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         SqlConnection.ClearAllPools()
         server.Stop()

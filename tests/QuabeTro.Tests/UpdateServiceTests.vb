@@ -18,10 +18,6 @@ Public Class UpdateServiceTests
         Return servico.FazActualizacoesWeb(1, "2015.121", AppDomain.CurrentDomain.BaseDirectory)
     End Function
 
-    Private Shared Function Conta(ByVal tabela As String) As Integer
-        Return CInt(StandInFixture.Scalar("SELECT COUNT(*) FROM " & tabela))
-    End Function
-
     Private Shared ReadOnly CursosNovos As String() = {
         "Científico-Humanístico de Ciências e Tecnologias", "Científico-Humanístico de Ciências Socioeconómicas",
         "Tecnológico de Administração", "Tecnológico de Marketing", "Tecnológico de Ordenamento do Território e Ambiente",
@@ -45,12 +41,12 @@ Public Class UpdateServiceTests
     Public Sub SecondRunReturnsNoErrorsAndAddsNothing()
         Assert.Empty(Corre())
         Dim tabelas As String() = {"C_Curso", "C_Disciplina", "C_MatrizCurricular", "C_DistribuicaoCurricular", "C_GrupoOpcaoDisciplinar", "C_ModuloCurricular", "D_VersaoWeb", "D_FreguesiasMISI"}
-        Dim antes As Integer() = tabelas.Select(AddressOf Conta).ToArray()
+        Dim antes As Integer() = tabelas.Select(AddressOf StandInFixture.Conta).ToArray()
         Assert.True(antes(0) >= 20)
         Assert.True(antes(6) >= 140)
 
         Assert.Empty(Corre())
-        Assert.Equal(antes, tabelas.Select(AddressOf Conta).ToArray())
+        Assert.Equal(antes, tabelas.Select(AddressOf StandInFixture.Conta).ToArray())
         Assert.True(servico.FazActualizacoes("2015.121"))
     End Sub
 
@@ -96,7 +92,7 @@ Public Class UpdateServiceTests
         Assert.Contains("2012.002", erros(0))
         Assert.Contains("D_Configuracao", erros(0))
         Assert.False(servico.CheckVersaoJaExiste("2012.002"))
-        Assert.Equal(0, Conta("D_VersaoWeb"))
+        Assert.Equal(0, StandInFixture.Conta("D_VersaoWeb"))
     End Sub
 
 End Class
