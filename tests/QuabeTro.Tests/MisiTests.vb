@@ -206,18 +206,94 @@ Public Class MisiTests
         Assert.Equal(0, StandInFixture.Conta("D_EscolasPrivadoMISI"))
     End Sub
 
-    <Fact>
-    Public Sub AWorkbookThatIsThereReachesOleDbWhoseFailureEscapesBeforeTheLoggingCatch()
-        Dim caminho As String = Site()
-        X("INSERT INTO D_EscolasPrivadoMISI (Codigo, Designacao, DRE) VALUES ('0001234', 'Colégio', 'Lisboa')")
-        ' Under Mono a backslash is an ordinary character of a file name, so this is the file the web path names.
+    ''' <summary>
+    ''' Puts a workbook of Workbooks/ where the web-mode code names it, &lt;site&gt;MISI_Util\&lt;name&gt;: under Mono the
+    ''' backslash is part of the file's name.
+    ''' </summary>
+    Private Shared Sub Livro(ByVal caminho As String, ByVal nome As String, Optional ByVal fixture As String = Nothing)
         Directory.CreateDirectory(caminho)
-        File.WriteAllText(caminho & "MISI_Util\MISI_EscolasPrivadas", "não é um livro do Excel")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Workbooks", If(fixture, nome) & ".xls"), caminho & "MISI_Util\" & nome)
+    End Sub
 
-        ' Mono's OleDbConnection constructor throws, and it stands before the Try whose Catch logs.
-        Assert.Throws(Of NotImplementedException)(Sub() Actualizacoes_Excel.ColocaEscolasPrivadasMISI(True, caminho))
+    <Fact>
+    Public Sub SchoolsAndGroupingsFollowTheirSheets()
+        Dim caminho As String = Site()
+        Livro(caminho, "MISI_Escolas")
+        Livro(caminho, "MISI_Agrupamentos")
+        X("INSERT INTO D_EscolasMISI (Cod_Escola, Agrup_ID, Nome, Sede, Freguesia) VALUES (1234567, 170099, 'Escola Secundária', 'N', 'Pena'); INSERT INTO D_EscolasMISI (Cod_Escola, Nome) VALUES (1111111, 'Escola fechada')")
+        X("INSERT INTO D_AgrupamentosMISI (Cod_Agrupamento, Nome_Agrupamento) VALUES (170001, 'Agrupamento de Escolas de Camões'); INSERT INTO D_AgrupamentosMISI (Cod_Agrupamento, Nome_Agrupamento) VALUES (170099, 'Agrupamento extinto')")
+
+        Actualizacoes_MISI.VerificaEscolasMISI(7654321, True, caminho)
+        Actualizacoes_MISI.VerificaAgrupamentosMISI(170002, True, caminho)
         Directory.Delete(caminho, True)
 
+        ' The stored school is updated, the new ones inserted (one without a grouping), the row without a code
+        ' skipped and the school that the sheet lacks deleted; the staging tables are gone.
+        Assert.Equal({"1234567|170001|Escola Secundária de Camões, D'Ouro|S|Arroios", "7654321|170002|Escola Básica do Castelo|N|Santa Maria Maior", "7777777||Escola Artística|S|Estrela"},
+                     Linhas("SELECT Cod_Escola, Agrup_ID, Nome, Sede, Freguesia FROM D_EscolasMISI ORDER BY Cod_Escola"))
+        Assert.Equal({"170001|Agrupamento de Escolas Gil Vicente", "170002|Agrupamento de Escolas do Castelo"},
+                     Linhas("SELECT Cod_Agrupamento, Nome_Agrupamento FROM D_AgrupamentosMISI ORDER BY Cod_Agrupamento"))
+        Assert.False(Actualizacoes_Funcoes.VerificaExisteTabela("D_EscolasMISI_TMP") Or Actualizacoes_Funcoes.VerificaExisteTabela("D_AgrupamentosMISI_TMP"))
+    End Sub
+
+    <Fact>
+    Public Sub CourseSheetAddsOnlyTheMissingCodesWithADescriptionWhileTheFullImportAddsEveryRow()
+        Dim caminho As String = Site()
+        Livro(caminho, "MISI_CursosCEF_EFA_Prof")
+        X("INSERT INTO D_CursosCEF_EFA_Prof_MEMISI (CodigoMISI, Descricao) VALUES (10, 'Técnico de Informática')")
+
+        Actualizacoes_Excel.VerificaNovosCursosCEF_EFA_Prof_MISI(True, caminho)
+        Assert.Equal({"10|Técnico de Informática", "20|Técnico de Turismo", "30|Operador de Jardinagem"},
+                     Linhas("SELECT CodigoMISI, Descricao FROM D_CursosCEF_EFA_Prof_MEMISI ORDER BY PK_CursoCEF_EFA_Prof_MEMISI"))
+
+        Actualizacoes_MISI.PreencheTabelaCursosCEF_EFA_Prof(True, caminho)
+        Directory.Delete(caminho, True)
+        Assert.Equal({"10", "10", "20", "20", "30", "30", "40"}, Linhas("SELECT CodigoMISI FROM D_CursosCEF_EFA_Prof_MEMISI ORDER BY CodigoMISI"))
+    End Sub
+
+    <Fact>
+    Public Sub SubjectSheetsInsertTheNamedRowsAndTheUpdateSheetRenamesAndAdds()
+        Dim caminho As String = Site()
+        Livro(caminho, "MISI_Tab_Completa_Disciplinas")
+        Livro(caminho, "MISI_Tab_Completa_Disciplinas_Update")
+
+        Actualizacoes_Excel.ColocaDisciplinasMISI(True, caminho)
+        Assert.Equal({"16001|Português|N|x|", "15001|Matemática A|S||x"}, Linhas("SELECT CodDisc, Disciplina, TemParametro, Sec_Regular_CursosGeral, Sec_Regular_CursosCH FROM D_DisciplinasMISI ORDER BY PK_DisciplinasMISI"))
+        Assert.True(Actualizacoes_Funcoes.VerificaExisteCampoTabela("C_Disciplina", "PodeMexerCodMISI"))
+
+        Actualizacoes_Excel.VerificaNovasDisciplinasMISI(True, caminho, "21901")
+        Actualizacoes_Excel.VerificaNovasDisciplinasMISI(True, caminho, "21901")
+        Directory.Delete(caminho, True)
+        Assert.Equal({"16001|Português (Secundário)|S|", "15001|Matemática A|S|", "21901|Oficina de Artes|N|x"}, Linhas("SELECT CodDisc, Disciplina, TemParametro, CET FROM D_DisciplinasMISI ORDER BY PK_DisciplinasMISI"))
+    End Sub
+
+    <Fact>
+    Public Sub PrivateSchoolsAreRebuiltFromTheirSheetWithSevenDigitCodes()
+        Dim caminho As String = Site()
+        Livro(caminho, "MISI_EscolasPrivadas")
+        X("DROP TABLE D_EscolasPrivadoMISI; CREATE TABLE D_EscolasPrivadoMISI (PK_EscolasPrivadoMISI INT IDENTITY PRIMARY KEY, Cod_Escola INT NULL, Designacao VARCHAR(255) NULL); INSERT INTO D_EscolasPrivadoMISI (Cod_Escola, Designacao) VALUES (1234, 'Colégio')")
+
+        Actualizacoes_MISI.VerificaTabelaEscolasPrivadasMISI(True, caminho)
+        Directory.Delete(caminho, True)
+
+        Assert.Equal({"0001234|Colégio de São José|Lisboa", "1234567|Externato do Parque|Norte"}, Linhas("SELECT Codigo, Designacao, DRE FROM D_EscolasPrivadoMISI ORDER BY Codigo"))
+    End Sub
+
+    <Fact>
+    Public Sub AWorkbookWithoutTheSheetIsLoggedInTheReturnedErrorList()
+        Dim caminho As String = Site()
+        Livro(caminho, "MISI_EscolasPrivadas", "MISI_Agrupamentos")
+        X("INSERT INTO D_EscolasPrivadoMISI (Codigo, Designacao, DRE) VALUES ('0001234', 'Colégio', 'Lisboa')")
+        ' A host reads the errors in the list that its update run returned; that run fails at once here.
+        X("DROP TABLE D_Configuracao")
+        Dim erros As List(Of String) = New ActualizacaoService().FazActualizacoesWeb(1, "2015.121", caminho)
+
+        Actualizacoes_Excel.ColocaEscolasPrivadasMISI(True, caminho)
+        Directory.Delete(caminho, True)
+
+        Assert.Equal(2, erros.Count)
+        Assert.Contains("Coloca Escolas Privadas MISI", erros(1))
+        Assert.Contains("MISI_EscolasPrivadas$", erros(1))
         Assert.Equal({"0001234|Colégio|Lisboa"}, Linhas("SELECT Codigo, Designacao, DRE FROM D_EscolasPrivadoMISI"))
     End Sub
 
