@@ -35,8 +35,6 @@ Public Class OleDbConnection
     Public Sub Dispose() Implements IDisposable.Dispose
         If Livro IsNot Nothing Then Livro.Dispose()
         If stream IsNot Nothing Then stream.Dispose()
-        Livro = Nothing
-        stream = Nothing
     End Sub
 End Class
 
@@ -56,7 +54,6 @@ Public Class OleDbCommand
         Dim m As Match = Forma.Match(sql)
         If Not m.Success Then Throw New InvalidOperationException("Jet stand-in: unsupported query: " & sql)
         Dim livro As IExcelDataReader = connection.Livro
-        If livro Is Nothing Then Throw New InvalidOperationException("Jet stand-in: the connection is not open.")
 
         Dim folha As String = m.Groups("folha").Value
         livro.Reset()
@@ -77,10 +74,10 @@ Public Class OleDbCommand
             filtro = colunas.FindIndex(Function(c) String.Equals(c, m.Groups("coluna").Value, StringComparison.OrdinalIgnoreCase))
             If filtro < 0 Then Throw New InvalidOperationException("Jet stand-in: sheet '" & folha & "$' has no column [" & m.Groups("coluna").Value & "].")
             For Each valor As String In m.Groups("lista").Value.Split(","c)
-                excluidos.Add(Texto(valor.Trim()))
+                excluidos.Add(Texto(valor))
             Next
         End If
-        Return New OleDb.OleDbDataReader(livro, colunas.Count, filtro, excluidos)
+        Return New OleDb.OleDbDataReader(livro, filtro, excluidos)
     End Function
 
     ''' <summary>A value as the filter compares it: numbers in their shortest invariant form.</summary>
@@ -102,13 +99,11 @@ Namespace OleDb
     Public Class OleDbDataReader
 
         Private ReadOnly livro As IExcelDataReader
-        Private ReadOnly colunas As Integer
         Private ReadOnly filtro As Integer
         Private ReadOnly excluidos As List(Of String)
 
-        Friend Sub New(ByVal livro As IExcelDataReader, ByVal colunas As Integer, ByVal filtro As Integer, ByVal excluidos As List(Of String))
+        Friend Sub New(ByVal livro As IExcelDataReader, ByVal filtro As Integer, ByVal excluidos As List(Of String))
             Me.livro = livro
-            Me.colunas = colunas
             Me.filtro = filtro
             Me.excluidos = excluidos
         End Sub
@@ -123,10 +118,7 @@ Namespace OleDb
         End Function
 
         Public Function GetValue(ByVal ordinal As Integer) As Object
-            If ordinal < 0 OrElse ordinal >= colunas Then Throw New IndexOutOfRangeException("Jet stand-in: no column " & ordinal & ".")
-            Dim valor As Object = If(ordinal < livro.FieldCount, livro.GetValue(ordinal), Nothing)
-            If valor Is Nothing Then Return DBNull.Value
-            Return valor
+            Return If(livro.GetValue(ordinal), DBNull.Value)
         End Function
 
         Public Sub Close()
