@@ -15,11 +15,11 @@ Namespace Actualizacao
 ''' </summary>
 Public Class ActualizacaoService
     ''' <summary>
-    ''' Because this list is Shared, every instance and thread sees the same list.
+    ''' Because this list is ThreadStatic, each thread sees its own list.
     ''' FazActualizacoesWeb replaces it at the start of each call, and EscreveLogErro appends to
-    ''' whatever list is current at that moment.
+    ''' whatever list is current on that thread at that moment.
     ''' </summary>
-    Private Shared ListaErrosActualizacaoWeb As List(Of String) = New List(Of String)
+    <ThreadStatic()> Private Shared ListaErrosActualizacaoWeb As List(Of String) = New List(Of String)
 
     ''' <summary>
     ''' Returns True if D_VersaoWeb holds any row whose text equals Versao exactly. No school filter
@@ -926,6 +926,7 @@ Public Class ActualizacaoService
 
         ' The list entry is added before the event log write, so it is kept even if that write
         ' fails.
+        If ListaErrosActualizacaoWeb Is Nothing Then ListaErrosActualizacaoWeb = New List(Of String)
         ListaErrosActualizacaoWeb.Add(sMessageUnt)
 
         ' Safe write attempt and catch provision
@@ -937,29 +938,30 @@ Public Class ActualizacaoService
     Private Shared Function WriteToEventLog(ByVal Entry As String, Optional ByVal AppName As String = "VB.NET Application", _
     Optional ByVal EventType As EventLogEntryType = EventLogEntryType.Error, Optional ByVal LogName As String = "Application") As Boolean
 
-        Dim objEventLog As New EventLog()
+        Using objEventLog As New EventLog()
 
-        Try
-            'Register the App as an Event Source
-            If Not EventLog.SourceExists(AppName) Then
-                ' The source is registered in LogName, which is Application by default.
-                EventLog.CreateEventSource(AppName, LogName)
-            End If
+            Try
+                'Register the App as an Event Source
+                If Not EventLog.SourceExists(AppName) Then
+                    ' The source is registered in LogName, which is Application by default.
+                    EventLog.CreateEventSource(AppName, LogName)
+                End If
 
-            objEventLog.Source = AppName
+                objEventLog.Source = AppName
 
-            'WriteEntry is overloaded; this is one
-            'of 10 ways to do it, but the others
-            'aren't quite as helpful            
-            objEventLog.WriteEntry(Entry, EventType)
+                'WriteEntry is overloaded; this is one
+                'of 10 ways to do it, but the others
+                'aren't quite as helpful            
+                objEventLog.WriteEntry(Entry, EventType)
 
-            Return True
-        Catch Ex As Exception
+                Return True
+            Catch Ex As Exception
 
-            ' Every failure is swallowed and reported only as False, and EscreveLogErro ignores
-            ' that return value.
-            Return False
-        End Try
+                ' Every failure is swallowed and reported only as False, and EscreveLogErro ignores
+                ' that return value.
+                Return False
+            End Try
+        End Using
     End Function
 
 End Class
