@@ -450,10 +450,13 @@ Public Class Actualizacoes_Excel
         Dim Caminho As String = ""
         Dim SQL As String = ""
 
-        ' If the staging table already exists it is reused as is. Rows left in it from an earlier
-        ' run stay and take part in the sync below.
+        ' If the staging table already exists it is reused after emptying it, so rows left in it
+        ' from an earlier run do not take part in the sync below.
         If Actualizacoes_Funcoes.VerificaExisteTabela("D_EscolasMISI_TMP") = False Then
             SQL = "CREATE TABLE [dbo].[D_EscolasMISI_TMP] (Cod_Escola INT NULL, Agrup_ID INT NULL, Nome VARCHAR(255) NULL, Sede VARCHAR(50) NULL, Freguesia VARCHAR(50) NULL)"
+            Actualizacoes_Funcoes.ExecuteSQL(SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, SQL)
+        Else
+            SQL = "DELETE FROM D_EscolasMISI_TMP"
             Actualizacoes_Funcoes.ExecuteSQL(SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, SQL)
         End If
 
@@ -509,14 +512,15 @@ Public Class Actualizacoes_Excel
             Else
                 MsgBox(v.ToString)
             End If
+            Exit Sub
 
         Finally
             cn.Dispose()
         End Try
 
 
-        ' This block runs even when reading the sheet failed above. The sync then uses whatever
-        ' rows had already reached the staging table.
+        ' This block runs only when the whole sheet was read above. The sync then uses the rows
+        ' that reached the staging table.
         Try
             ' UPDATE ... FROM with a join is SQL Server syntax. If a code appears more than once
             ' in the staging table, which of its rows supplies the values is not determined.
@@ -536,9 +540,8 @@ Public Class Actualizacoes_Excel
                   "WHERE (Cod_Escola NOT IN (SELECT Cod_Escola FROM D_EscolasMISI))"
             Actualizacoes_Funcoes.ExecuteSQL(SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, SQL)
 
-            ' This removes every school whose code is absent from the staging table, so a partly
-            ' loaded sheet removes the schools it is missing. A NULL in the subquery would make
-            ' NOT IN match nothing and delete no rows.
+            ' This removes every school whose code is absent from the staging table. A NULL in the
+            ' subquery would make NOT IN match nothing and delete no rows.
             SQL = "DELETE FROM D_EscolasMISI WHERE (Cod_Escola NOT IN (SELECT Cod_Escola FROM D_EscolasMISI_TMP))"
             Actualizacoes_Funcoes.ExecuteSQL(SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, SQL)
 
@@ -563,9 +566,12 @@ Public Class Actualizacoes_Excel
         Dim Caminho As String = ""
         Dim SQL As String = ""
 
-        ' An existing staging table is reused with whatever rows it already holds.
+        ' An existing staging table is reused after emptying it.
         If Actualizacoes_Funcoes.VerificaExisteTabela("D_AgrupamentosMISI_TMP") = False Then
             SQL = "CREATE TABLE [dbo].[D_AgrupamentosMISI_TMP] (Cod_Agrupamento INT NULL, Nome_Agrupamento VARCHAR(255) NULL)"
+            Actualizacoes_Funcoes.ExecuteSQL(SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, SQL)
+        Else
+            SQL = "DELETE FROM D_AgrupamentosMISI_TMP"
             Actualizacoes_Funcoes.ExecuteSQL(SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, SQL)
         End If
 
@@ -609,13 +615,14 @@ Public Class Actualizacoes_Excel
             Else
                 MsgBox(v.ToString)
             End If
+            Exit Sub
 
         Finally
             cn.Dispose()
         End Try
 
 
-        ' This block runs even when reading the sheet failed above, using the rows already staged.
+        ' This block runs only when the whole sheet was read above, using the rows staged.
         Try
             SQL = "UPDATE D_AgrupamentosMISI " & _
                   "SET D_AgrupamentosMISI.Nome_Agrupamento = D_AgrupamentosMISI_TMP.Nome_Agrupamento " & _
@@ -628,8 +635,7 @@ Public Class Actualizacoes_Excel
                   "WHERE (Cod_Agrupamento NOT IN (SELECT Cod_Agrupamento FROM D_AgrupamentosMISI))"
             Actualizacoes_Funcoes.ExecuteSQL(SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, SQL)
 
-            ' This deletes every grouping whose code is absent from the staging table, so a
-            ' partial load removes the groupings it is missing.
+            ' This deletes every grouping whose code is absent from the staging table.
             SQL = "DELETE FROM D_AgrupamentosMISI WHERE (Cod_Agrupamento NOT IN (SELECT Cod_Agrupamento FROM D_AgrupamentosMISI_TMP))"
             Actualizacoes_Funcoes.ExecuteSQL(SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, SQL)
 
