@@ -39,7 +39,7 @@ Namespace DAL
                                 ' Boxed Equals compares both type and value, so a Where value of a
                                 ' different numeric type than the property never matches, even
                                 ' when the numbers agree.
-                                If Not val.Equals(Where.ParameterValue) Then
+                                If Not Object.Equals(val, Where.ParameterValue) Then
                                     remove = True
                                 End If
                         End Select
