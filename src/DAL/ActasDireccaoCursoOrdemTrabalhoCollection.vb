@@ -32,7 +32,7 @@ Namespace DAL
 							' Boxed Equals also compares type, so an Integer 5 does not match a
 							' Long 5. Only Equals conditions filter, and matching items are
 							' removed in place.
-							If Not columnValue.Equals(test.ParameterValue) Then
+							If Not Object.Equals(columnValue, test.ParameterValue) Then
 								remove = True
 							End If
 							
