@@ -28,7 +28,7 @@ Namespace DAL
                         ' ignored.
                         Select Case col.Comparison
                             Case Comparison.Equals
-                                If Not (val.Equals(col.ParameterValue)) Then
+                                If Not (Object.Equals(val, col.ParameterValue)) Then
                                     isFiltered = True
                                 End If
                         End Select
