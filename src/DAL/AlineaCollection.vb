@@ -21,7 +21,7 @@ Namespace DAL
                     Dim val As Object = propertyInfo.GetValue(item, Nothing)
                     Select Case e.Comparison
                         Case Comparison.Equals
-                            If Not val.Equals(e.ParameterValue) Then
+                            If Not Object.Equals(val, e.ParameterValue) Then
                                 remove = True
                             End If
                         End Select
