@@ -48,7 +48,7 @@ Namespace DAL
 
                             Case Comparison.Equals
 
-                                If Not val.Equals(where.ParameterValue) Then
+                                If Not Object.Equals(val, where.ParameterValue) Then
                                     remove = True
                                 End If
 
