@@ -41,7 +41,7 @@ Namespace DAL
                                 ' Equals on a boxed value also compares types. An Integer property
                                 ' of 5 against a Long 5 or the string "5" counts as unequal, so
                                 ' the item is removed.
-                                remove = Not ValueToFilter.Equals(column.ParameterValue)
+                                remove = Not Object.Equals(ValueToFilter, column.ParameterValue)
                         End Select
                     End If
                     If remove Then
