@@ -37,7 +37,7 @@ Namespace DAL
                                 ' Matching is by value and type. For example, Id_Arquivo_Winga =
                                 ' 12 matches Integer 12, but it does not match Long 12 or "12".
                                 ' Only Equals conditions can remove an item.
-                                remove = Not ValueToFilter.Equals(column.ParameterValue)
+                                remove = Not Object.Equals(ValueToFilter, column.ParameterValue)
                         End Select
                     End If
                     If remove Then
