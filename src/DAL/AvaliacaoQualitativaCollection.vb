@@ -33,7 +33,7 @@ Namespace DAL
                         ValueToFilter = pi.GetValue(item, Nothing)
                         Select Case column.Comparison
                             Case Comparison.Equals
-                                remove = Not ValueToFilter.Equals(column.ParameterValue)
+                                remove = Not [Object].Equals(ValueToFilter, column.ParameterValue)
                         End Select
                     End If
                     If remove Then
