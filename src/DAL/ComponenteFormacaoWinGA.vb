@@ -26,8 +26,8 @@ Public Class ComponenteFormacaoWinGACollection
 			For Each w As SubSonic.Where In Me.wheres
 				Dim remove As Boolean = False
 				' The Where's column name is looked up as a property of the record, so it has to
-				' match a property name.
-				Dim pi As System.Reflection.PropertyInfo = o.GetType().GetProperty(w.ColumnName)
+				' match a property name, ignoring case.
+				Dim pi As System.Reflection.PropertyInfo = o.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
 				If pi.CanRead Then
 					Dim val As Object = pi.GetValue(o, Nothing)
 					' Only Equals comparisons are applied. An item is never removed because of any
