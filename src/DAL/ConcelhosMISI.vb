@@ -36,7 +36,7 @@ Public Class ConcelhosMISICollection
 						Case SubSonic.Comparison.Equals
 							' Boxed Equals needs matching types. For example, an Integer 7 IDWinga
 							' against a Long 7 parameter is unequal, and the item is removed.
-							If Not val.Equals(w.ParameterValue) Then
+							If Not Object.Equals(val, w.ParameterValue) Then
 								remove = True
 							End If
 					End Select
