@@ -32,9 +32,9 @@ Namespace DAL
                 ' it.
                 For Each clause As Where In Me.wheres
                     Dim removeItem As Boolean = False
-                    ' The property is looked up by the clause's column name exactly as given, so
-                    ' that name has to match a property name of this class.
-                    Dim property1 As System.Reflection.PropertyInfo = item.GetType().GetProperty(clause.ColumnName)
+                    ' The property is looked up by the clause's column name ignoring case, so
+                    ' that name has to match a property name of this class apart from casing.
+                    Dim property1 As System.Reflection.PropertyInfo = item.GetType().GetProperty(clause.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                     If property1.CanRead Then
                         Dim value As Object = property1.GetValue(item, Nothing)
