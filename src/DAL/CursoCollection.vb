@@ -36,7 +36,7 @@ Namespace DAL
                         ' place.
                         Select Case clause.Comparison
                             Case Comparison.Equals
-                                If Not value.Equals(clause.ParameterValue) Then
+                                If Not Object.Equals(value, clause.ParameterValue) Then
                                     removeItem = True
                                 End If
                         End Select
