@@ -29,7 +29,7 @@ Public Class CursosCEF_Efa_Prof_MemisiCollection
                             ' Uses the property value's own Equals, so the parameter must have the
                             ' same type. For example, an Integer 5 compared with a Long 5 is not
                             ' equal, and the item is removed.
-                            If Not val.Equals(col.ParameterValue) Then
+                            If Not Object.Equals(val, col.ParameterValue) Then
                                 remove = True
                             End If
                     End Select
