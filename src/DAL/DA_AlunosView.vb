@@ -28,8 +28,8 @@ Namespace DAL
                 For Each _where As Where In Me.wheres
                     Dim isMatch As Boolean = False
                     ' The condition's ColumnName is used as the name of a property on the item, so
-                    ' it has to match a readable property name as declared on the class.
-                    Dim _property = item.[GetType]().GetProperty(_where.ColumnName)
+                    ' it has to match a readable property name on the class, ignoring case.
+                    Dim _property = item.[GetType]().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.IgnoreCase)
                     If _property.CanRead Then
                         Dim val As Object = _property.GetValue(item, Nothing)
                         Select Case _where.Comparison
@@ -39,7 +39,7 @@ Namespace DAL
                                 ' that item is then dropped. The comparison uses the value's own
                                 ' Equals, so a boxed Integer property is not equal to a Long
                                 ' parameter of the same number.
-                                If Not val.Equals(_where.ParameterValue) Then
+                                If Not Object.Equals(val, _where.ParameterValue) Then
                                     isMatch = True
                                 End If
                         End Select
@@ -490,7 +490,7 @@ Namespace DAL
                         Dim val As Object = _property.GetValue(item, Nothing)
                         Select Case _where.Comparison
                             Case Comparison.Equals
-                                If Not val.Equals(_where.ParameterValue) Then
+                                If Not Object.Equals(val, _where.ParameterValue) Then
                                     isMatch = True
                                 End If
                         End Select
