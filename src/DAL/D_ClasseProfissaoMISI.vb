@@ -26,9 +26,9 @@ Public Class ClasseProfissaoMISICollection
             Dim item As ClasseProfissaoMISI = Me(i)
             For Each where As SubSonic.Where In Me.wheres
                 Dim shouldRemove As Boolean = False
-                ' ColumnName must exactly name a property of ClasseProfissaoMISI, since the lookup
-                ' is by reflection and case-sensitive.
-                Dim p As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName)
+                ' ColumnName must name a property of ClasseProfissaoMISI, since the lookup
+                ' is by reflection; case is ignored.
+                Dim p As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
 
                 If p.CanRead Then
                     Dim propertyValue As Object = p.GetValue(item, Nothing)
@@ -36,7 +36,7 @@ Public Class ClasseProfissaoMISICollection
                         Case SubSonic.Comparison.Equals
                             ' Values are compared with Object.Equals. For strings this is ordinal
                             ' and case-sensitive, so "abc" does not match "ABC".
-                            If Not propertyValue.Equals(where.ParameterValue) Then
+                            If Not Object.Equals(propertyValue, where.ParameterValue) Then
                                 shouldRemove = True
                             End If
                         ' Other comparison kinds are ignored, so those clauses keep every item.
