@@ -34,9 +34,9 @@ Namespace DAL
 				For Each col As SubSonic.Where In Me.wheres
 					Dim compareTo As Object = Nothing
 
-					' The where's ColumnName is looked up as a property name, case-sensitively. It
-					' must match a property such as Id_Dapp, not the column name ID_DAPP.
-					Dim _p As Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName)
+					' The where's ColumnName is looked up as a property name, ignoring case, so the
+					' column name ID_DAPP finds the property Id_Dapp.
+					Dim _p As Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName, Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
 					If _p.CanRead Then
 						compareTo = _p.GetValue(item, Nothing)
 						' Only Equals clauses can remove an item. Every other comparison is
@@ -46,7 +46,7 @@ Namespace DAL
 								' Equals on boxed values also compares type. For example, an
 								' Integer property holding 2 does not equal a Long 2, so the
 								' parameter value must have the property's type.
-								If Not compareTo.Equals(col.ParameterValue) Then
+								If Not Object.Equals(compareTo, col.ParameterValue) Then
 									shouldRemove = True
 								End If
 								Exit Select
