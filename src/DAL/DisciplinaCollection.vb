@@ -22,7 +22,7 @@ Public Class DisciplinaCollection
                     Dim val As Object = propInfo.GetValue(item, Nothing)
                     Select Case col.Comparison
                         Case Comparison.Equals
-                            If Not val.Equals(col.ParameterValue) Then
+                            If Not Object.Equals(val, col.ParameterValue) Then
                                 remove = True
                             End If
                     End Select
