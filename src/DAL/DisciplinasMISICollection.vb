@@ -33,7 +33,7 @@ Public Class DisciplinasMISICollection
 
                     Select Case where.Comparison
                         Case Comparison.Equals
-                            If Not val.Equals(where.ParameterValue) Then
+                            If Not Object.Equals(val, where.ParameterValue) Then
                                 remove = True
                             End If
                     End Select
