@@ -30,7 +30,7 @@ Partial Public Class DistribuicaoCurricularCollection
                         Case SubSonic.Comparison.Equals
                             ' Equals on boxed values also compares types, so an Integer 5 never
                             ' matches a Long 5.
-                            If Not itemValue.Equals(Where.ParameterValue) Then
+                            If Not Object.Equals(itemValue, Where.ParameterValue) Then
                                 likes = True
                             End If
                     End Select
