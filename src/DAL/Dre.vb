@@ -26,14 +26,14 @@ Namespace DAL
                     Dim removeItem As Boolean = False
                     ' The clause's column name is looked up as a property name on the record, so
                     ' it must match a property such as Pk_Dre or Descricao.
-                    Dim test As System.Reflection.PropertyInfo = item.GetType().GetProperty(clause.ColumnName)
+                    Dim test As System.Reflection.PropertyInfo = item.GetType().GetProperty(clause.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
 
                     If test.CanRead Then
                         Dim val As Object = test.GetValue(item, Nothing)
 
                         Select Case clause.Comparison
                             Case Comparison.Equals
-                                If Not val.Equals(clause.ParameterValue) Then
+                                If Not Object.Equals(val, clause.ParameterValue) Then
                                     removeItem = True
                                 End If
 
