@@ -30,7 +30,7 @@ Namespace DAL
 
                         Select Case clause.Comparison
                             Case Comparison.Equals
-                                If Not val.Equals(clause.ParameterValue) Then
+                                If Not Object.Equals(val, clause.ParameterValue) Then
                                     removeItem = True
                                 End If
 
