@@ -34,7 +34,7 @@ Public Class EquipaPedagogicaActaCollection
                     ' an item.
                     Select Case test.Comparison
                         Case SubSonic.Comparison.Equals
-                            If Not val.Equals(test.ParameterValue) Then
+                            If Not Object.Equals(val, test.ParameterValue) Then
                                 found = True
                             End If
 
