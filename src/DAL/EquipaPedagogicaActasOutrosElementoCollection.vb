@@ -37,7 +37,7 @@ Namespace DAL
                         compareTo = _testPropInfo.GetValue(item, Nothing)
                         Select Case test.Comparison
                             Case Is = SubSonic.Comparison.Equals
-                                If Not (compareTo.Equals(test.ParameterValue)) Then
+                                If Not (Object.Equals(compareTo, test.ParameterValue)) Then
                                     removeItem = True
                                 End If
                         End Select
