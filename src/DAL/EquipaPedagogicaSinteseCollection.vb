@@ -37,7 +37,7 @@ Public Class EquipaPedagogicaSinteseCollection
                         Case Comparison.Equals
                             ' match means the condition failed. The item is removed when its value
                             ' differs from the parameter value.
-                            If Not val.Equals(whereClause.ParameterValue) Then
+                            If Not Object.Equals(val, whereClause.ParameterValue) Then
                                 match = True
                             End If
 
