@@ -42,7 +42,7 @@ Public Class EscolaCollection
                     ' so it never removes an item.
                     Select Case w.Comparison
                         Case Comparison.Equals
-                            If Not colValue.Equals(w.ParameterValue) Then
+                            If Not Object.Equals(colValue, w.ParameterValue) Then
                                 pass = True
                             End If
                     End Select
