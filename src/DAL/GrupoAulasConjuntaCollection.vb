@@ -27,7 +27,7 @@ Public Class GrupoAulasConjuntaCollection
                             ' An item is removed as soon as one Equals condition fails. Only items
                             ' equal on every Equals condition remain, and other comparison kinds
                             ' are ignored.
-                            If Not value.Equals(where.ParameterValue) Then
+                            If Not System.Object.Equals(value, where.ParameterValue) Then
                                 isMatch = True
                             End If
 
