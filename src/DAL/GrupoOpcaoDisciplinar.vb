@@ -30,7 +30,7 @@ Namespace DAL
                 ' An item is removed as soon as one condition fails, so all conditions must hold
                 ' for it to stay.
                 For Each whereItem As Where In wheres
-                    testPropInfo = item.GetType().GetProperty(whereItem.ColumnName)
+                    testPropInfo = item.GetType().GetProperty(whereItem.ColumnName, Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
 
                     If testPropInfo.CanRead Then
                         Dim val As Object = testPropInfo.GetValue(item, Nothing)
@@ -41,7 +41,7 @@ Namespace DAL
                                 ' Object.Equals on a boxed value also compares types. An Integer
                                 ' property holding 5 against a Long parameter of 5 counts as
                                 ' different, so the item is removed.
-                                If Not val.Equals(whereItem.ParameterValue) Then
+                                If Not Object.Equals(val, whereItem.ParameterValue) Then
                                     remove = True
                                 End If
                         End Select
