@@ -25,10 +25,10 @@ Public Class HabilitacoesRecorrenteDisciplinaCollection
             ' and the rest are not checked.
             For Each Where As Where In Wheres
                 Dim remove As Boolean = False
-                ' Where.ColumnName is looked up as a property name, and the lookup is
-                ' case-sensitive. It must match the property spelling, for example
-                ' "Fk_Disciplina", not the column spelling "FK_Disciplina".
-                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(Where.ColumnName)
+                ' Where.ColumnName is looked up as a property name, and the lookup ignores
+                ' case. The column spelling "FK_Disciplina" finds the property
+                ' "Fk_Disciplina".
+                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(Where.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
                 If pi.CanRead Then
                     Dim val As Object = pi.GetValue(item, Nothing)
                     ' Only Comparison.Equals can remove an item. A condition with any other
