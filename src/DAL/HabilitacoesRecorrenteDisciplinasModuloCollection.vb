@@ -26,7 +26,7 @@ Public Class HabilitacoesRecorrenteDisciplinasModuloCollection
                     Dim val As Object = pi.GetValue(item, Nothing)
                     Select Case Where.Comparison
                         Case Comparison.Equals
-                            If Not val.Equals(Where.ParameterValue) Then
+                            If Not Object.Equals(val, Where.ParameterValue) Then
                                 remove = True
                             End If
                     End Select
