@@ -26,17 +26,16 @@ Public Class HorarioDataCollection
             Dim item As HorarioData = Me(i)
             For Each test As SubSonic.Where In Wheres
                 Dim remove As Boolean = False
-                ' The Where's ColumnName is looked up as a property name of the item, so it has to
-                ' match the property spelling, such as Fk_Sala rather than the column name
-                ' FK_Sala.
-                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName)
+                ' The Where's ColumnName is looked up as a property name of the item, ignoring
+                ' case, so the column name FK_Sala finds the property Fk_Sala.
+                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
 				
                 If pi.CanRead Then
                     Dim val As Object = pi.GetValue(item, Nothing)
                     Select Case test.Comparison
 
                         Case Comparison.Equals
-                            If Not val.Equals(test.ParameterValue) Then
+                            If Not Object.Equals(val, test.ParameterValue) Then
                                 remove = True
                             End If
                         Case Else
