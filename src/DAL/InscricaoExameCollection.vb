@@ -25,14 +25,14 @@ Public Class InscricaoExameCollection
             Dim item As InscricaoExame = Me(i)
             For Each test As SubSonic.Where In Wheres
                 Dim remove As Boolean = False
-                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName)
+                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 				
                 If pi.CanRead Then
                     Dim val As Object = pi.GetValue(item, Nothing)
                     Select Case test.Comparison
 
                         Case Comparison.Equals
-                            If Not val.Equals(test.ParameterValue) Then
+                            If Not Object.Equals(val, test.ParameterValue) Then
                                 remove = True
                             End If
                         Case Else
