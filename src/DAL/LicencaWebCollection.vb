@@ -27,7 +27,7 @@ Public Class LicencaWebCollection
                     Select Case _where.Comparison
 
                         Case SubSonic.Comparison.Equals
-                            If Not val.Equals(_where.ParameterValue) Then
+                            If Not System.Object.Equals(val, _where.ParameterValue) Then
                                 found = true
                             End If
                     End Select
