@@ -32,7 +32,7 @@ Namespace DAL
 					' list.
 					Select Case where.Comparison
 						case Comparison.Equals
-							If Not val.Equals(where.ParameterValue) Then
+							If Not Object.Equals(val, where.ParameterValue) Then
 								bit = True
 								Exit select
 							End If
