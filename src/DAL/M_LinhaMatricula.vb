@@ -47,7 +47,7 @@ Namespace DAL
                                 ' The comparison uses Object.Equals, so the boxed types must agree
                                 ' as well as the values. For example, an Integer property never
                                 ' equals a Long parameter holding the same number.
-                                If propValue.Equals(Where.ParameterValue) Then
+                                If Object.Equals(propValue, Where.ParameterValue) Then
                                     isMatch = True
                                 End If
                         End Select
