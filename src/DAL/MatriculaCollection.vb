@@ -33,7 +33,7 @@ Public Class MatriculaCollection
                     ' Only Equals is checked. Other comparisons never remove an item.
                     Select Case w.Comparison
                         Case Comparison.Equals
-                            If (Not val.Equals(w.ParameterValue)) Then
+                            If (Not Object.Equals(val, w.ParameterValue)) Then
                                 remove = True
                             End If
                             Exit Select
