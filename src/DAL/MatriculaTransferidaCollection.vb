@@ -25,7 +25,7 @@ Public Class MatriculaTransferidaCollection
                     Dim val As Object = prop.GetValue(item, Nothing)
                     Select Case col.Comparison
                         Case SubSonic.Comparison.Equals
-                            If Not val.Equals(col.ParameterValue) Then
+                            If Not Object.Equals(val, col.ParameterValue) Then
                                 shouldRemove = True
                             End If
                     End Select
