@@ -37,7 +37,7 @@ Namespace DAL
                         Dim val As Object = prop.GetValue(item, Nothing)
 
                         Select Case (column.Comparison)
-                            Case Comparison.Equals : If Not val.Equals(column.ParameterValue) Then remove = True
+                            Case Comparison.Equals : If Not Object.Equals(val, column.ParameterValue) Then remove = True
                         End Select
 
                     End If
