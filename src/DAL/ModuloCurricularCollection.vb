@@ -42,7 +42,7 @@ Namespace DAL
                         Case SubSonic.Comparison.Equals
                             ' Equals on boxed values also compares type, so Integer 5 and Long 5
                             ' differ.
-                            If (columnValue.Equals(compare) = False) Then
+                            If (Object.Equals(columnValue, compare) = False) Then
                                 _iscurrent = True
                             End If
                     End Select
