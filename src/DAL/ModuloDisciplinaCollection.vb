@@ -29,7 +29,7 @@ Namespace DAL
                             Case Comparison.Equals
                                 ' Boxed Equals also compares types: Integer 5 does not equal Long
                                 ' 5.
-                                If Not val.Equals(Where.ParameterValue) Then
+                                If Not Object.Equals(val, Where.ParameterValue) Then
                                     remove = True
                                 End If
                         End Select
