@@ -35,7 +35,7 @@ Namespace DAL
                         ' Other comparisons never remove an item.
                         Select Case Where.Comparison
                             Case Comparison.Equals
-                                If Not value.Equals(Where.ParameterValue) Then
+                                If Not System.Object.Equals(value, Where.ParameterValue) Then
                                     remove = True
                                 End If
                                 Exit Select
