@@ -14,8 +14,8 @@ Public Class NomeAnoEscolarCollection
 
     ''' <summary>
     ''' Removes, in place, every loaded item that fails any where clause, and returns this same
-    ''' collection. Each clause's column name must equal a NomeAnoEscolar property name exactly,
-    ''' case included, since it is looked up by reflection.
+    ''' collection. Each clause's column name must match a NomeAnoEscolar property name, ignoring
+    ''' case, since it is looked up by reflection.
     ''' </summary>
     Public Function Filter() As NomeAnoEscolarCollection
         ' Walks backwards so removing item i does not shift items still to be visited.
@@ -25,7 +25,7 @@ Public Class NomeAnoEscolarCollection
                 ' Reset for each clause; the first failing clause removes the item, and Exit For
                 ' stops checking it.
                 Dim removeItem As Boolean = False
-                Dim left As PropertyInfo = item.GetType().GetProperty(whereClause.ColumnName)
+                Dim left As PropertyInfo = item.GetType().GetProperty(whereClause.ColumnName, BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
                 If left.CanRead Then
                     Dim aValue As Object = left.GetValue(item, Nothing)
                     ' Only Equals clauses can remove an item; any other comparison leaves it in
@@ -35,7 +35,7 @@ Public Class NomeAnoEscolarCollection
                             ' Boxed Equals compares types too: an Integer property value 5 against
                             ' a Long 5 is unequal. Nullable columns read as 0, so a clause value
                             ' of 0 also keeps rows that are NULL.
-                            If Not aValue.Equals(whereClause.ParameterValue) Then removeItem = True
+                            If Not Object.Equals(aValue, whereClause.ParameterValue) Then removeItem = True
                     End Select
                 End If
                 If removeItem Then
