@@ -39,7 +39,7 @@ Namespace DAL
                                 ' Equals on boxed values also compares types. For example, an
                                 ' Integer property of 5 against a Long parameter of 5 is not
                                 ' equal, so the item is dropped.
-                                compare = propValue.Equals(whereItem.ParameterValue)
+                                compare = Object.Equals(propValue, whereItem.ParameterValue)
                         End Select
                     End If
                     If compare = False Then
