@@ -39,7 +39,7 @@ Namespace DAL
                                 ' Object.Equals needs matching types. For example, an Integer
                                 ' property of 3 against a Long parameter of 3 is not equal, so the
                                 ' item is removed.
-                                compare = propValue.Equals(whereItem.ParameterValue)
+                                compare = Object.Equals(propValue, whereItem.ParameterValue)
                         End Select
                     End If
                     If compare = False Then
