@@ -36,7 +36,7 @@ Public Class ProfessorAgendaCollection
                     Dim val = prop.GetValue(item, Nothing)
                     Select Case where.Comparison
                         Case Comparison.Equals
-                            If (val.Equals(where.ParameterValue)) = False Then
+                            If (Object.Equals(val, where.ParameterValue)) = False Then
                                 remove = True
                             End If
                     End Select
