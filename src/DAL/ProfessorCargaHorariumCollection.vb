@@ -38,7 +38,7 @@ Public Class ProfessorCargaHorariumCollection
                     ' item in place.
                     Select Case wh.Comparison
                         Case Comparison.Equals
-                            If Not val.Equals(wh.ParameterValue) Then
+                            If Not Object.Equals(val, wh.ParameterValue) Then
                                 compare = True
                             End If
                     End Select
