@@ -18,7 +18,7 @@ Public Class ProfessorCollection
                     ' Only Equals conditions can remove an item. Any other comparison keeps it.
                     Select Case _where.Comparison
                         Case Comparison.Equals
-                            If Not val.Equals(_where.ParameterValue) Then
+                            If Not Object.Equals(val, _where.ParameterValue) Then
                                 removeItem = True
                             End If
                     End Select
