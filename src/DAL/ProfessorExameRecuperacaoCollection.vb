@@ -32,7 +32,7 @@ Namespace DAL
 								' Only Equals conditions are applied; a value that differs from
 								' ParameterValue marks the row for removal, so every kept row
 								' matches each condition.
-								If Not val.Equals(where.ParameterValue) Then
+								If Not Object.Equals(val, where.ParameterValue) Then
 									isMatch = True
 								End If
 						End Select
