@@ -43,7 +43,7 @@ Public Class ProfessorSinteseCollection
 
                     Select Case where.Comparison
                         Case Comparison.Equals
-                            If Not val.Equals(where.ParameterValue) Then
+                            If Not Object.Equals(val, where.ParameterValue) Then
                                 shouldRemove = True
                                 Exit Select
                             End If
