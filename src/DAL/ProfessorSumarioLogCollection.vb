@@ -28,7 +28,7 @@ Public Class ProfessorSumarioLogCollection
                     Select Case col.Comparison
                         Case Comparison.Equals
 
-                            compare = Not val.Equals(col.ParameterValue)
+                            compare = Not Object.Equals(val, col.ParameterValue)
                     End Select
                 End If
                 If compare = True Then
