@@ -34,7 +34,7 @@ Namespace DAL
 					Dim remove As Boolean = False
 					' The condition's column name is used as a property name on the item, looked
 					' up by reflection.
-					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If prop.CanRead Then
 						Dim val As Object = prop.GetValue(item, Nothing)
 						' Only Equals is evaluated. Any other comparison leaves remove False, so
