@@ -31,7 +31,7 @@ Public Class ProfissoesExemplosMISICollection
                     Dim value As Object = [property].GetValue(item, Nothing)
                     Select Case w.Comparison
                         Case SubSonic.Comparison.Equals
-                            If Not value.Equals(w.ParameterValue) Then
+                            If Not Object.Equals(value, w.ParameterValue) Then
                                 remove = True
                             End If
                     End Select
