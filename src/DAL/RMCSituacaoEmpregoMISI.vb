@@ -24,10 +24,10 @@ Public Class SituacaoEmpregoMISICollection
             For Each condition As Where In Me.wheres
                 Dim shouldRemove As Boolean = False
 
-                ' ColumnName is used as a property name. It must match a public property of the
-                ' entry type exactly, including case, so "PK_SituacaoEmpregoMISI" does not find
+                ' ColumnName is used as a property name. It is matched to a public instance property
+                ' of the entry type ignoring case, so "PK_SituacaoEmpregoMISI" finds
                 ' Pk_SituacaoEmpregoMISI.
-                Dim property_info As Reflection.PropertyInfo = entry.GetType().GetProperty(condition.ColumnName)
+                Dim property_info As Reflection.PropertyInfo = entry.GetType().GetProperty(condition.ColumnName, Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
                 If property_info.CanRead Then
                     Dim value As Object = property_info.GetValue(entry, Nothing)
                     ' Only Equals is evaluated. A condition with any other comparison never
@@ -37,7 +37,7 @@ Public Class SituacaoEmpregoMISICollection
                             ' Both sides are compared as boxed objects, so their types must match
                             ' as well. An Integer property of 5 against a Long parameter of 5
                             ' counts as different, and the entry is removed.
-                            If Not value.Equals(condition.ParameterValue) Then shouldRemove = True
+                            If Not Object.Equals(value, condition.ParameterValue) Then shouldRemove = True
                     End Select
                 End If
                 If shouldRemove Then
