@@ -23,9 +23,9 @@ Public Class SituacaoMatriculaCollection
             For Each condition As Where In Me.wheres
                 Dim shouldRemove As Boolean = False
 
-                ' The condition's ColumnName is looked up as a case-sensitive public property name
+                ' The condition's ColumnName is looked up as a case-insensitive public property name
                 ' on the entry type, not as a database column name.
-                Dim property_info As Reflection.PropertyInfo = entry.GetType().GetProperty(condition.ColumnName)
+                Dim property_info As Reflection.PropertyInfo = entry.GetType().GetProperty(condition.ColumnName, Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
                 If property_info.CanRead Then
                     Dim value As Object = property_info.GetValue(entry, Nothing)
                     ' Comparisons other than Equals are ignored and never remove an entry.
@@ -33,7 +33,7 @@ Public Class SituacaoMatriculaCollection
                         Case Comparison.Equals
                             ' This uses the boxed Equals, so an Integer 3 and a Long 3 are not
                             ' equal and the entry is dropped.
-                            If Not value.Equals(condition.ParameterValue) Then shouldRemove = True
+                            If Not Object.Equals(value, condition.ParameterValue) Then shouldRemove = True
                     End Select
                 End If
                 If shouldRemove Then
