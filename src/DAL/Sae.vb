@@ -26,7 +26,7 @@ Namespace DAL
                 For Each condition As Where In Me.wheres
                     Dim remove As Boolean = False
                     ' If we can read the property value, get it here.
-                    Dim property_ As System.Reflection.PropertyInfo = item.GetType().GetProperty(condition.ColumnName)
+                    Dim property_ As System.Reflection.PropertyInfo = item.GetType().GetProperty(condition.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
                     If property_.CanRead Then
                         Dim columnValue As Object = property_.GetValue(item, Nothing)
                         Select Case condition.Comparison
@@ -34,7 +34,7 @@ Namespace DAL
                                 ' Object.Equals compares the boxed type as well as the value, so
                                 ' an Integer property never equals a Long parameter. For example,
                                 ' Pk_Sae = 5 against 5L removes the item.
-                                If Not columnValue.Equals(condition.ParameterValue) Then
+                                If Not Object.Equals(columnValue, condition.ParameterValue) Then
                                     remove = True
                                 End If
                         End Select
