@@ -34,7 +34,7 @@ Namespace DAL
                                 ' Object.Equals compares the boxed type as well as the value, so
                                 ' an Integer property never equals a Long parameter. For example,
                                 ' Pk_Sala = 3 against 3L removes the item.
-                                If Not columnValue.Equals(condition.ParameterValue) Then
+                                If Not Object.Equals(columnValue, condition.ParameterValue) Then
                                     remove = True
                                 End If
                         End Select
