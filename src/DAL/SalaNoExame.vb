@@ -34,7 +34,7 @@ Namespace DAL
 						' removes an item.
 						Select Case Where.Comparison
 							Case Comparison.Equals
-								If Not value.Equals(Where.ParameterValue) Then
+								If Not Object.Equals(value, Where.ParameterValue) Then
                                     remove = True
 								End If
 						End Select
