@@ -28,7 +28,7 @@ Namespace DAL
                         Dim columnValue As Object = property_.GetValue(item, Nothing)
                         Select Case condition.Comparison
                             Case Comparison.Equals
-                                If Not columnValue.Equals(condition.ParameterValue) Then
+                                If Not Object.Equals(columnValue, condition.ParameterValue) Then
                                     remove = True
                                 End If
                         End Select
