@@ -53,10 +53,10 @@ Namespace DAL
 				' An item is kept only if it passes every stored condition.
 				For Each test As Where In wheres
 					Dim remove As Boolean = False
-					' ColumnName is matched case-sensitively against the item's property names, so
-					' Pk_SistemaEnsino and Designacao are found but the column name
-					' PK_SistemaEnsino is not.
-					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName)
+					' ColumnName is matched case-insensitively against the item's property names, so
+					' Pk_SistemaEnsino and Designacao are found, as is the column name
+					' PK_SistemaEnsino.
+					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
 					If prop.CanRead Then
 						Dim val As Object = prop.GetValue(item, Nothing)
 						' Only Equals conditions are applied. Any other comparison never removes
