@@ -28,7 +28,7 @@ Public Class SituacaoMatriculaNivelEnsinoCollection
                         Case Comparison.Equals
                             ' This uses the boxed comparison, so an Integer 5 against a Long 5
                             ' counts as unequal.
-                            If Not value.Equals(condition.ParameterValue) Then shouldRemove = True
+                            If Not Object.Equals(value, condition.ParameterValue) Then shouldRemove = True
                     End Select
                 End If
                 If shouldRemove Then
