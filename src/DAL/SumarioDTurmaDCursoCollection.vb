@@ -30,7 +30,7 @@ Namespace DAL
                             Case SubSonic.Comparison.Equals
                                 ' Boxed Equals is type-sensitive: an Integer 5 against a Long 5
                                 ' counts as a mismatch and removes the item.
-                                If Not ValorInspecionado.Equals(col.ParameterValue) Then
+                                If Not Object.Equals(ValorInspecionado, col.ParameterValue) Then
                                     PaFilterOk = True
                                 End If
 
