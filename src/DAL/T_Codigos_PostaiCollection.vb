@@ -24,7 +24,7 @@ Public Class T_Codigos_PostaiCollection
           ' Only Equals conditions can remove an item. Other comparisons are ignored.
           Select Case condition.Comparison
             Case Comparison.Equals
-              If Not compareTo.Equals(condition.ParameterValue) Then
+              If Not Object.Equals(compareTo, condition.ParameterValue) Then
                 shouldRemove = True
               End If
           End Select
