@@ -37,7 +37,7 @@ Namespace DAL
                     Dim removeItem As Boolean = False
                     ' The condition's column name is looked up as a property name on
                     ' TempoTipoFaltum.
-                    Dim property1 As Reflection.PropertyInfo = GetType(TempoTipoFaltum).GetProperty(colValue.ColumnName)
+                    Dim property1 As Reflection.PropertyInfo = GetType(TempoTipoFaltum).GetProperty(colValue.ColumnName, Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
                     If property1.CanRead Then
                         Dim val As Object = property1.GetValue(item, Nothing)
                         ' Only Equals comparisons can remove an item. Any other comparison leaves
