@@ -45,7 +45,7 @@ Namespace DAL
 							' Boxed Equals also compares types: an Integer 5 does not equal a Long
 							' 5. Nullable columns such as TipoFalta read null as 0, so a filter on
 							' 0 also keeps rows stored as null.
-							If Not value.Equals(whereItem.ParameterValue) Then remove = True
+							If Not [Object].Equals(value, whereItem.ParameterValue) Then remove = True
 						End Select
 					End If
 					If remove Then
