@@ -37,7 +37,7 @@ Namespace DAL
 						compareTo = _p.GetValue(item, Nothing)
 						Select Case col.Comparison
 							Case Comparison.Equals
-								If Not compareTo.Equals(col.ParameterValue) Then
+								If Not Object.Equals(compareTo, col.ParameterValue) Then
 									shouldRemove = True
 								End If
 								Exit Select
