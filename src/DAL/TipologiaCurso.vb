@@ -34,9 +34,9 @@ Namespace DAL
 				Dim item As TipologiaCurso = Me(i)
 				For Each whereItem As Where In wheres
 					Dim remove As Boolean = False
-					' The Where column name must match the property name exactly, case included,
+					' The Where column name is matched to the property name without regard to case,
 					' for example "Pk_TipologiaCurso".
-					Dim property_local As PropertyInfo = item.[GetType]().GetProperty(whereItem.ColumnName)
+					Dim property_local As PropertyInfo = item.[GetType]().GetProperty(whereItem.ColumnName, BindingFlags.IgnoreCase Or BindingFlags.Public Or BindingFlags.Instance)
 					If property_local.CanRead Then
 						Dim value As Object = property_local.GetValue(item, Nothing)
 						Select case whereItem.Comparison
