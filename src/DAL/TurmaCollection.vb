@@ -18,7 +18,7 @@ Namespace DAL
             For i As Integer = Me.Count - 1 To 0 Step -1
                 Dim item As Turma = Me(i)
                 For Each where As Where In Me.wheres
-                    Dim IsMatch As Boolean = False
+                    Dim IsMatch As Boolean = True
                     Dim propInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
                     If propInfo.CanRead Then
                         Dim val As Object = propInfo.GetValue(item, Nothing)
@@ -28,7 +28,7 @@ Namespace DAL
                         End Select
                     End If
                     ' An item must match every where clause; the first miss removes it. Only
-                    ' Equals comparisons can match, so any other comparison removes the item.
+                    ' Equals comparisons are checked, so any other comparison keeps the item.
                     If Not IsMatch Then
                         Me.Remove(item)
                         Exit For
