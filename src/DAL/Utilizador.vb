@@ -31,12 +31,12 @@ Namespace DAL
                     Dim match As Boolean = False
                     ' where.ColumnName is looked up as a property name on the item, so it has to
                     ' name a public property of it.
-                    Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+                    Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
                     If pi.CanRead Then
                         Dim val As Object = pi.GetValue(item, Nothing)
                         Select Case where.Comparison
                             Case  Comparison.Equals
-                            If Not val.Equals(where.ParameterValue) Then
+                            If Not Object.Equals(val, where.ParameterValue) Then
                                 match=True
                             End If
                         End Select
