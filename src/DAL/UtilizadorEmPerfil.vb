@@ -30,7 +30,7 @@ Namespace DAL
                     ' marks the item for removal.
                     Dim match As Boolean = False
                     ' where.ColumnName is looked up as a property name on the item.
-                    Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+                    Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
                     If pi.CanRead Then
                         Dim val As Object = pi.GetValue(item, Nothing)
                         Select Case where.Comparison
