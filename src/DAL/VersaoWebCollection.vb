@@ -33,7 +33,7 @@ Namespace DAL
                         Dim itemValue As Object = p.GetValue(item, Nothing)
                         Select Case where.Comparison
                             Case Comparison.Equals
-                                If Not itemValue.Equals(where.ParameterValue) Then remove = True
+                                If Not Object.Equals(itemValue, where.ParameterValue) Then remove = True
                         End Select
                     End If
                         If remove Then
