@@ -472,7 +472,7 @@ Namespace DALIDENT
                 For Each w As SubSonic.Where In Me.wheres
                     Dim removeItem As Boolean = False
                     ' w.ColumnName is used as a property name on the item type.
-                    Dim pi As System.Reflection.PropertyInfo = o.GetType().GetProperty(w.ColumnName)
+                    Dim pi As System.Reflection.PropertyInfo = o.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         Dim propertyValue As Object = pi.GetValue(o, Nothing)
                         Select Case w.Comparison
@@ -480,7 +480,7 @@ Namespace DALIDENT
                                 ' Equals compares the boxed values, so an Integer property matches
                                 ' only an Integer parameter. For example, 5 does not equal a Long
                                 ' 5 or the string "5".
-                                If Not propertyValue.Equals(w.ParameterValue) Then
+                                If Not Object.Equals(propertyValue, w.ParameterValue) Then
                                     removeItem = True
                                 End If
                         End Select
