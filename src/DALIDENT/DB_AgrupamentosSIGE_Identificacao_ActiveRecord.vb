@@ -310,13 +310,13 @@ Namespace DALIDENT
 					bRemove = False
 					'loop through the items and remove the ones that don't match
 					'get the property value from the entity
-					Dim pi As PropertyInfo = cx.GetType().GetProperty(wh.ColumnName)
+					Dim pi As PropertyInfo = cx.GetType().GetProperty(wh.ColumnName, BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
 					If pi.CanRead Then
 						Dim val As Object = pi.GetValue(cx, Nothing)
 						' perform our comparison
 						Select Case wh.Comparison
 							Case Comparison.Equals
-								If Not val.Equals(wh.ParameterValue) Then
+								If Not Object.Equals(val, wh.ParameterValue) Then
 									bRemove = True
 								End If
 
