@@ -18,7 +18,7 @@ Public Class EmailApagadoCollection
                     ' Only Equals conditions can drop an item; other comparisons keep it.
                     Select Case col.Comparison
                         Case SubSonic.Comparison.Equals
-                            If Not val.Equals(col.ParameterValue) Then
+                            If Not Object.Equals(val, col.ParameterValue) Then
                                 remove = True
                             End If
                     End Select
