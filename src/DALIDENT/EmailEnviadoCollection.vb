@@ -23,7 +23,7 @@ Namespace DALIDENT
 						Dim val = w.ParameterValue
 						Select Case w.Comparison
 							Case Comparison.Equals
-								If Not propVal.Equals(val) Then
+								If Not Object.Equals(propVal, val) Then
 									' True here means the values differ, so the record gets
 									' removed.
 									isMatch = True
