@@ -26,7 +26,7 @@ Public Class EquivEscalaoSIGE3Collection
             Dim item As EquivEscalaoSIGE3 = Me(i)
             For Each colFilter As SubSonic.Where In wheres
                 Dim remove As Boolean = False
-                Dim pi As PropertyInfo = item.GetType().GetProperty(colFilter.ColumnName)
+                Dim pi As PropertyInfo = item.GetType().GetProperty(colFilter.ColumnName, BindingFlags.IgnoreCase Or BindingFlags.Public Or BindingFlags.Instance)
                 If (pi.CanRead) Then
                     Dim val As Object = pi.GetValue(item, Nothing)
                     Select Case colFilter.Comparison
@@ -35,7 +35,7 @@ Public Class EquivEscalaoSIGE3Collection
                             ' property's type: Integer 5 does not equal Long 5. Nullable Integer
                             ' properties read 0 when the column is null, so filtering on 0 also
                             ' keeps rows with null.
-                            If (Not val.Equals(colFilter.ParameterValue)) Then
+                            If (Not Object.Equals(val, colFilter.ParameterValue)) Then
                                 remove = True
                             End If
                     End Select
