@@ -26,7 +26,7 @@ Public Class EquivEscalaoSIGE3EscaloCollection
                     Dim val As Object = pi.GetValue(item, Nothing)
                     Select Case colFilter.Comparison
                         Case SubSonic.Comparison.Equals
-                            If (Not val.Equals(colFilter.ParameterValue)) Then
+                            If (Not Object.Equals(val, colFilter.ParameterValue)) Then
                                 remove = True
                             End If
                     End Select
