@@ -34,7 +34,7 @@ Public Class IdentAlunoCollection
 					Dim val As Object = pi.GetValue(item, Nothing)
 					Select Case where.Comparison
 						Case Comparison.Equals
-							If Not val.Equals(where.ParameterValue) Then
+							If Not Object.Equals(val, where.ParameterValue) Then
 								bRemove = True
 							End If
 					End Select
