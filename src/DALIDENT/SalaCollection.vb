@@ -33,7 +33,7 @@ Namespace DALIDENT
                     Dim columnValue as Object = item.GetType.GetProperty(Where.ColumnName).GetValue(item,nothing)
                     Select Case Where.Comparison
                         Case SubSonic.Comparison.Equals
-                          If Not columnValue.Equals(Where.ParameterValue) Then bRemove = True
+                          If Not Object.Equals(columnValue, Where.ParameterValue) Then bRemove = True
                     End Select
                     If bRemove Then
                         Me.Remove(item)
