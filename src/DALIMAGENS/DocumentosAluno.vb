@@ -38,7 +38,7 @@ Public Class DocumentosSumariosRecorrenteCollection
 							' Compares the property value with the parameter using Object.Equals,
 							' so both value and type must match. For example, an Integer 5 does
 							' not equal a Long 5.
-							If Not val.Equals(test.ParameterValue) Then
+							If Not System.Object.Equals(val, test.ParameterValue) Then
 								remove = True
 							End If
 							Exit Select
