@@ -36,7 +36,7 @@ Namespace DALIMAGENS
                                 ' Equals also compares types, so the parameter value must have the
                                 ' property's type. Comparisons other than Equals never remove an
                                 ' item.
-                                If Not value.Equals(where.ParameterValue) Then
+                                If Not Object.Equals(value, where.ParameterValue) Then
                                     remove = True
                                 End If
                         End Select
