@@ -27,9 +27,12 @@ Public Class ImagemCollection
             Dim item As Imagem = Me(i)
             For Each _where As Where In wheres
                 Dim remove As Boolean = False
-                ' ColumnName must name a property of Imagem, for example ImagemX rather than the
-                ' column name Imagem. Otherwise p is Nothing.
-                Dim p As PropertyInfo = item.GetType().GetProperty(_where.ColumnName)
+                ' ColumnName may name a property of Imagem or one of its columns; case is ignored and
+                ' the column Imagem maps to the property ImagemX.
+                Dim p As PropertyInfo = item.GetType().GetProperty(_where.ColumnName, BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.IgnoreCase)
+                If p Is Nothing AndAlso String.Equals(_where.ColumnName, Imagem.Columns.ImagemX, StringComparison.OrdinalIgnoreCase) Then
+                    p = item.GetType().GetProperty("ImagemX")
+                End If
                 If p.CanRead Then
                     Dim val As Object = p.GetValue(item, Nothing)
                     Select Case _where.Comparison
