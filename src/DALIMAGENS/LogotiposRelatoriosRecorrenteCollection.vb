@@ -31,7 +31,7 @@ Public Class LogotiposRelatoriosRecorrenteCollection
                     Dim val As Object = p.GetValue(item, Nothing)
                     Select Case _where.Comparison
                         Case Comparison.Equals
-                            If Not val.Equals(_where.ParameterValue) Then
+                            If Not Object.Equals(val, _where.ParameterValue) Then
                                 remove = True
                             End If
                     End Select
