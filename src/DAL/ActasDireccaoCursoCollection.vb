@@ -28,7 +28,7 @@ Namespace DAL
                     Dim remove As Boolean = False
                     ' The Where column name is looked up as a property name of ActasDireccaoCurso.
                     ' The two must therefore match.
-                    Dim prop As System.Reflection.PropertyInfo = GetType(ActasDireccaoCurso).GetProperty(Where.ColumnName)
+                    Dim prop As System.Reflection.PropertyInfo = GetType(ActasDireccaoCurso).GetProperty(Where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                     If prop.CanRead Then
                         Dim val As Object = prop.GetValue(item, Nothing)

@@ -23,7 +23,7 @@ Namespace DAL
 			For Each test As Where In wheres
 				Dim columnValue As Object = Nothing
 				Dim remove As Boolean = False
-				Dim prop As PropertyInfo = item.GetType().GetProperty(test.ColumnName )
+				Dim prop As PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 				If prop.CanRead Then
 					columnValue= prop.GetValue (item,Nothing)
                  

@@ -21,7 +21,7 @@ Namespace DAL
                 For Each col As Where In wheres
                     Dim isFiltered As Boolean = False
                     ' The column name must match a property name on the item.
-                    Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName)
+                    Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If (prop.CanRead) Then
                         Dim val As Object = prop.GetValue(item, Nothing)
                         ' Only Equals conditions can remove an item. Other comparisons are

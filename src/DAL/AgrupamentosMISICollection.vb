@@ -21,12 +21,12 @@ Namespace DAL
             ' parameter.
             For Each e As Where In wheres
                 Dim remove As Boolean = False
-                Dim propertyInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(e.ColumnName)
+                Dim propertyInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(e.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If propertyInfo.CanRead Then
                     Dim val As Object = propertyInfo.GetValue(item, Nothing)
                     Select Case e.Comparison
                         Case Comparison.Equals
-                            If Not val.Equals(e.ParameterValue) Then
+                            If Not Object.Equals(val, e.ParameterValue) Then
                                 remove = True
                             End If
                         End Select

@@ -16,7 +16,7 @@ Namespace DAL
             ' property is looked up by the condition's ColumnName.
             For Each e As Where In wheres
                 Dim remove As Boolean = False
-                Dim propertyInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(e.ColumnName)
+                Dim propertyInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(e.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If propertyInfo.CanRead Then
                     Dim val As Object = propertyInfo.GetValue(item, Nothing)
                     Select Case e.Comparison

@@ -38,7 +38,7 @@ Namespace DAL
                 For Each where As Where In wheres
 
                     remove = False
-                    pInfo = item.GetType().GetProperty(where.ColumnName)
+                    pInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                     If pInfo.CanRead Then
 

@@ -32,7 +32,7 @@ Namespace DAL
                         Dim val As Object = pi.GetValue(item, Nothing)
                         Select Case colFilter.Comparison
                             Case SubSonic.Comparison.Equals
-                                If Not val.Equals(colFilter.ParameterValue) Then
+                                If Not Object.Equals(val, colFilter.ParameterValue) Then
                                     bRemove = True
                                 End If
                         End Select

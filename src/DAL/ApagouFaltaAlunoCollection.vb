@@ -21,7 +21,7 @@ Namespace DAL
                 ' remove an item; any other comparison keeps it.
                 For Each colFilter As SubSonic.Where In Me.wheres
                     Dim bRemove As Boolean = False
-                    Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(colFilter.ColumnName)
+                    Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(colFilter.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         Dim val As Object = pi.GetValue(item, Nothing)
                         Select Case colFilter.Comparison

@@ -26,7 +26,7 @@ Public Class AreaFormacaoCollection
 			Dim item As AreaFormacao = Me(i)
 			For Each condition As Where In Me.wheres
 				Dim shouldRemove As Boolean = False
-				Dim p As PropertyInfo = item.GetType().GetProperty(condition.ColumnName)
+				Dim p As PropertyInfo = item.GetType().GetProperty(condition.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
 				If p.CanRead Then
 					Dim value As Object = p.GetValue(item, Nothing)
@@ -34,7 +34,7 @@ Public Class AreaFormacaoCollection
 					' removes an item.
 					Select Case condition.Comparison
 						Case Comparison.Equals
-							If Not value.Equals(condition.ParameterValue) Then
+							If Not Object.Equals(value, condition.ParameterValue) Then
 								shouldRemove = True
 							End If
 					End Select

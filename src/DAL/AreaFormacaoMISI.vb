@@ -28,10 +28,9 @@ Namespace DAL
                 For Each column As Where In wheres
                     Dim remove As Boolean = False
                     Dim ValueToFilter As Object
-                    ' ColumnName is looked up as a property of the item with a case-sensitive
-                    ' match. It must be spelled like the property, e.g. Pk_AreaFormacaoMISI, not
-                    ' like the database column PK_AreaFormacaoMISI.
-                    Dim pi As Reflection.PropertyInfo = item.[GetType]().GetProperty(column.ColumnName)
+                    ' ColumnName is looked up as a property of the item ignoring case, so the
+                    ' database column PK_AreaFormacaoMISI finds Pk_AreaFormacaoMISI.
+                    Dim pi As Reflection.PropertyInfo = item.[GetType]().GetProperty(column.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         ValueToFilter = pi.GetValue(item, Nothing)
                         ' Only Equals conditions can remove an item; any other comparison keeps

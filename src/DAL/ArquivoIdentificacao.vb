@@ -27,9 +27,9 @@ Namespace DAL
                 For Each column As Where In wheres
                     Dim remove As Boolean = False
                     Dim ValueToFilter As Object
-                    ' The property is found by exact, case-sensitive name, so a condition must use
-                    ' Id_Arquivo_Winga rather than the column name ID_Arquivo_Winga.
-                    Dim pi As Reflection.PropertyInfo = item.[GetType]().GetProperty(column.ColumnName)
+                    ' The property is found by name ignoring case, so the column name
+                    ' ID_Arquivo_Winga finds Id_Arquivo_Winga.
+                    Dim pi As Reflection.PropertyInfo = item.[GetType]().GetProperty(column.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         ValueToFilter = pi.GetValue(item, Nothing)
                         Select Case column.Comparison

@@ -22,13 +22,13 @@ Namespace DAL
 		Public Function Filter() As AvaliacaoQualitativaCollection
             For i As Integer = Me.Count - 1 To 0 Step -1
                 Dim item As AvaliacaoQualitativa = Me(i)
-                ' Each condition's ColumnName must be an exact, case-sensitive property name. An
+                ' Each condition's ColumnName must be a property name, case aside. An
                 ' Integer property compared with Long or String values never matches, so the item
                 ' is removed.
                 For Each column As Where In wheres
                     Dim remove As Boolean = False
                     Dim ValueToFilter As Object
-                    Dim pi As Reflection.PropertyInfo = item.[GetType]().GetProperty(column.ColumnName)
+                    Dim pi As Reflection.PropertyInfo = item.[GetType]().GetProperty(column.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         ValueToFilter = pi.GetValue(item, Nothing)
                         Select Case column.Comparison

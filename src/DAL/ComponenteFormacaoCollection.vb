@@ -25,13 +25,13 @@ Public Class ComponenteFormacaoCollection
             Dim item As ComponenteFormacao = Me(i)
             For Each where As SubSonic.Where In Me.wheres
                 Dim shouldRemove As Boolean = False
-                Dim p As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName)
+                Dim p As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                 If p.CanRead Then
                     Dim propertyValue As Object = p.GetValue(item, Nothing)
                     Select Case where.Comparison
                         Case SubSonic.Comparison.Equals
-                            If Not propertyValue.Equals(where.ParameterValue) Then
+                            If Not Object.Equals(propertyValue, where.ParameterValue) Then
                                 shouldRemove = True
                             End If
                         Case Else

@@ -37,7 +37,7 @@ Public Class ComponenteFormacaoWinGACollection
 							' Equals compares boxed values, so the types must match. For example,
 							' an Integer 5 property against a Long 5 parameter counts as
 							' different, and the item is removed.
-							If Not val.Equals(w.ParameterValue) Then
+							If Not Object.Equals(val, w.ParameterValue) Then
 								remove = True
 							End If
 					End Select

@@ -27,7 +27,7 @@ Public Class ConcelhosMISICollection
 				Dim remove As Boolean = False
 				' The Where's column name must match a property name of ConcelhosMISI, because it
 				' is resolved by reflection.
-				Dim pi As System.Reflection.PropertyInfo = o.GetType().GetProperty(w.ColumnName)
+				Dim pi As System.Reflection.PropertyInfo = o.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 				If pi.CanRead Then
 					Dim val As Object = pi.GetValue(o, Nothing)
 					' Only Equals comparisons are applied. Any other comparison kind leaves the

@@ -13,7 +13,7 @@ Public Class ConfiguracaoCollection
             Dim item As Configuracao = Me(i)
             For Each w As Where In wheres
                 Dim remove As Boolean = False
-                Dim prop = item.[GetType]().GetProperty(w.ColumnName)
+                Dim prop = item.[GetType]().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
                     Dim val = prop.GetValue(item, Nothing)
                     ' Only Equals conditions can remove an item; other comparisons keep it.

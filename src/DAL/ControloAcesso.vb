@@ -42,7 +42,7 @@ Namespace DAL
                         ' comparison never removes an item.
                         Select Case clause.Comparison
                             Case Comparison.Equals
-                                If Not value.Equals(clause.ParameterValue) Then
+                                If Not Object.Equals(value, clause.ParameterValue) Then
                                     removeItem = True
                                 End If
                         End Select

@@ -28,7 +28,7 @@ Namespace DAL
                 Dim item As Curso = Me(i)
                 For Each clause As Where In Me.wheres
                     Dim removeItem As Boolean = False
-                    Dim property1 As System.Reflection.PropertyInfo = item.GetType().GetProperty(clause.ColumnName)
+                    Dim property1 As System.Reflection.PropertyInfo = item.GetType().GetProperty(clause.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                     If property1.CanRead Then
                         Dim value As Object = property1.GetValue(item, Nothing)

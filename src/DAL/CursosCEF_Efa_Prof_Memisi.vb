@@ -19,8 +19,8 @@ Public Class CursosCEF_Efa_Prof_MemisiCollection
             For Each col As Where In Me.wheres
                 Dim remove As Boolean = False
                 ' Each where's ColumnName is looked up as a public property name on the record, so
-                ' it must match a property exactly, including case.
-                Dim propInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName)
+                ' it must match a property, case aside.
+                Dim propInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If propInfo.CanRead Then
                     Dim val As Object = propInfo.GetValue(item, Nothing)
                     ' Only Comparison.Equals can remove an item. Any other comparison keeps it.

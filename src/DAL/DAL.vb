@@ -548,7 +548,7 @@ Namespace DAL
                 For Each condition As Where In Me.wheres
                     ' The condition's column name is looked up as a public property name on the
                     ' record's type.
-                    Dim column As PropertyInfo = item.GetType().GetProperty(condition.ColumnName)
+                    Dim column As PropertyInfo = item.GetType().GetProperty(condition.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     Dim shouldRemove As Boolean = False
                     Dim itemValue As Object
                     ' Write-only properties are skipped, so a condition on one of them never
@@ -560,7 +560,7 @@ Namespace DAL
                                 ' Equals on the boxed value is type-sensitive: an Integer 5 does
                                 ' not equal a Long 5 or the string "5". The parameter value must
                                 ' therefore have the property's own type.
-                                If Not itemValue.Equals(condition.ParameterValue) Then shouldRemove = True
+                                If Not Object.Equals(itemValue, condition.ParameterValue) Then shouldRemove = True
                         End Select
                         If (shouldRemove) Then
                             Me.Remove(item)
@@ -905,7 +905,7 @@ Namespace DAL
                 Dim item As NivelEnsino = Me(i)
                 ' The first failing condition removes the record and ends the checks for it.
                 For Each condition As Where In Me.wheres
-                    Dim column As PropertyInfo = item.GetType().GetProperty(condition.ColumnName)
+                    Dim column As PropertyInfo = item.GetType().GetProperty(condition.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     Dim shouldRemove As Boolean = False
                     Dim itemValue As Object
                     If column.CanRead Then
@@ -914,7 +914,7 @@ Namespace DAL
                             Case Comparison.Equals
                                 ' The parameter value must have the property's own type, or every
                                 ' record is removed.
-                                If Not itemValue.Equals(condition.ParameterValue) Then shouldRemove = True
+                                If Not Object.Equals(itemValue, condition.ParameterValue) Then shouldRemove = True
                         End Select
                         If (shouldRemove) Then
                             Me.Remove(item)

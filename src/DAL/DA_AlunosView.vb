@@ -485,7 +485,7 @@ Namespace DAL
                 Dim item As EscolasPrivadoMISI = Me(i)
                 For Each _where As Where In Me.wheres
                     Dim isMatch As Boolean = False
-                    Dim _property = item.[GetType]().GetProperty(_where.ColumnName)
+                    Dim _property = item.[GetType]().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If _property.CanRead Then
                         Dim val As Object = _property.GetValue(item, Nothing)
                         Select Case _where.Comparison
@@ -799,12 +799,12 @@ Namespace DAL
                 Dim item As EstatutoAlunoMedidasCorrectiva = Me(i)
                 For Each _where As Where In Me.wheres
                     Dim isMatch As Boolean = False
-                    Dim _property = item.[GetType]().GetProperty(_where.ColumnName)
+                    Dim _property = item.[GetType]().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If _property.CanRead Then
                         Dim val As Object = _property.GetValue(item, Nothing)
                         Select Case _where.Comparison
                             Case Comparison.Equals
-                                If Not val.Equals(_where.ParameterValue) Then
+                                If Not Object.Equals(val, _where.ParameterValue) Then
                                     isMatch = True
                                 End If
                         End Select

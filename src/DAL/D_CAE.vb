@@ -27,9 +27,9 @@ Namespace DAL
                 Dim item As Cae = Me(i)
                 For Each where As SubSonic.Where In Me.wheres
                     Dim shouldRemove As Boolean = False
-                    ' The clause's ColumnName must match a public property name of Cae exactly,
-                    ' including case, because the lookup is done by reflection.
-                    Dim p As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName)
+                    ' The clause's ColumnName must match a public property name of Cae, case aside,
+                    ' because the lookup is done by reflection.
+                    Dim p As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                     If p.CanRead Then
                         Dim propertyValue As Object = p.GetValue(item, Nothing)
@@ -38,7 +38,7 @@ Namespace DAL
                                 ' This uses Object.Equals on boxed values, so the types must
                                 ' match: an Fk_Dre of 5 does not equal a Long 5. A NULL FK_DRE
                                 ' reads as 0 and therefore matches a value of 0.
-                                If Not propertyValue.Equals(where.ParameterValue) Then
+                                If Not Object.Equals(propertyValue, where.ParameterValue) Then
                                     shouldRemove = True
                                 End If
                             ' Comparisons other than Equals never remove an item.

@@ -17,7 +17,7 @@ Public Class DisciplinaCollection
             Dim item As Disciplina = Me(i)
             For Each col As Where In Me.wheres
                 Dim remove As Boolean = False
-                Dim propInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName)
+                Dim propInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If propInfo.CanRead Then
                     Dim val As Object = propInfo.GetValue(item, Nothing)
                     Select Case col.Comparison

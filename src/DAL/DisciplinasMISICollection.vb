@@ -26,7 +26,7 @@ Public Class DisciplinasMISICollection
             Dim item As DisciplinasMISI = Me(i)
             For Each where As SubSonic.Where In wheres
                 Dim remove As Boolean = False
-                Dim p As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+                Dim p As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                 If p.CanRead Then
                     Dim val As Object = p.GetValue(item, Nothing)

@@ -23,7 +23,7 @@ Partial Public Class DistribuicaoCurricularCollection
             For Each Where As SubSonic.Where In wheres
                 Dim likes As Boolean = False
                 Dim itemValue As Object
-                Dim prop As PropertyInfo = item.[GetType]().GetProperty(Where.ColumnName)
+                Dim prop As PropertyInfo = item.[GetType]().GetProperty(Where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
                     itemValue = prop.GetValue(item, Nothing)
                     Select Case Where.Comparison

@@ -23,14 +23,14 @@ Partial Public Class DistritosMISICollection
             For Each Where As SubSonic.Where In wheres
                 Dim likes As Boolean = False
                 Dim itemValue As Object
-                Dim prop As PropertyInfo = item.[GetType]().GetProperty(Where.ColumnName)
+                Dim prop As PropertyInfo = item.[GetType]().GetProperty(Where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
                     itemValue = prop.GetValue(item, Nothing)
                     Select Case Where.Comparison
                         Case SubSonic.Comparison.Equals
                             ' Boxed Equals also compares types, so an Integer 5 never matches a
                             ' Long 5.
-                            If Not itemValue.Equals(Where.ParameterValue) Then
+                            If Not Object.Equals(itemValue, Where.ParameterValue) Then
                                 likes = True
                             End If
                     End Select

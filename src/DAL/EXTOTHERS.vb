@@ -319,7 +319,7 @@ Namespace DAL
                         ' comparison never removes a row.
                         Select Case where.Comparison
                             Case SubSonic.Comparison.Equals
-                                If Not propValue.Equals(where.ParameterValue) Then
+                                If Not Object.Equals(propValue, where.ParameterValue) Then
                                     removeItem = True
                                 End If
                         End Select
@@ -569,8 +569,8 @@ Namespace DAL
                 For Each where As SubSonic.Where In Me.wheres
                     Dim removeItem As Boolean = False
                     ' The Where column name is looked up as a public property name on the record,
-                    ' so the two names must match.
-                    Dim pi As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName)
+                    ' so the two names must match apart from case.
+                    Dim pi As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         Dim propValue As Object = pi.GetValue(item, Nothing)
                         ' Only Equals comparisons are evaluated; a condition with any other
@@ -935,14 +935,14 @@ Namespace DAL
 
                 For Each where As SubSonic.Where In Me.wheres
                     Dim removeItem As Boolean = False
-                    Dim pi As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName)
+                    Dim pi As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         Dim propValue As Object = pi.GetValue(item, Nothing)
                         ' Only Equals comparisons are evaluated; a condition with any other
                         ' comparison never removes a row.
                         Select Case where.Comparison
                             Case SubSonic.Comparison.Equals
-                                If Not propValue.Equals(where.ParameterValue) Then
+                                If Not Object.Equals(propValue, where.ParameterValue) Then
                                     removeItem = True
                                 End If
                         End Select

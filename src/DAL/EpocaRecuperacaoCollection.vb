@@ -27,7 +27,7 @@ Public Class EpocaRecuperacaoCollection
 
 
                 ' The condition's column name is looked up as a property name on the item.
-                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName)
+                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If pi.CanRead Then
                     Dim val As Object = pi.GetValue(item, Nothing)
                     ' Only Equals is applied. A condition with any other comparison never removes

@@ -24,15 +24,15 @@ Public Class EquipaPedagogicaActasOrdemTrabalhoCollection
             For Each wItem As Where In Me.wheres
                 Dim wasRemoved As Boolean = False
 
-                Dim pInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(wItem.ColumnName)
+                Dim pInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(wItem.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If (pInfo.CanRead) Then
                     Dim val As Object = pInfo.GetValue(item, Nothing)
 
                     Select Case wItem.Comparison
                         Case Comparison.Equals
                             ' Equality is type-exact: a boxed Integer 5 does not equal a boxed
-                            ' Long 5. The property value must not be Nothing.
-                            If Not val.Equals(wItem.ParameterValue) Then
+                            ' Long 5.
+                            If Not Object.Equals(val, wItem.ParameterValue) Then
                                 Me.Remove(item)
                                 wasRemoved = True
                             End If

@@ -32,7 +32,7 @@ Namespace DAL
                     Dim removeItem As Boolean = False
                     Dim compareTo As Object
                     Dim _testPropInfo As Reflection.PropertyInfo
-                    _testPropInfo = item.GetType().GetProperty(test.ColumnName)
+                    _testPropInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If _testPropInfo.CanRead Then
                         compareTo = _testPropInfo.GetValue(item, Nothing)
                         Select Case test.Comparison

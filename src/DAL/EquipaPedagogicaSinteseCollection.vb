@@ -27,7 +27,7 @@ Public Class EquipaPedagogicaSinteseCollection
                 Dim match As Boolean = False
                 ' The column name of each where clause is looked up as a property name on the
                 ' item.
-                Dim prop As PropertyInfo = item.[GetType]().GetProperty(whereClause.ColumnName)
+                Dim prop As PropertyInfo = item.[GetType]().GetProperty(whereClause.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
                     Dim val As Object = prop.GetValue(item, Nothing)
                     ' Only Equals conditions are evaluated. Any other comparison leaves match

@@ -35,8 +35,8 @@ Public Class EquipaPedagogicaSintesesAvaliacaoCollection
             For Each filterWhere As Where In wheres
                 Dim isMatch As Boolean = False
                 ' ColumnName is looked up as a property name of the item. It must name a readable
-                ' public property, spelled as that property and not as the database column.
-                Dim compareTo As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(filterWhere.ColumnName)
+                ' public property, spelled as that property or as the database column, case aside.
+                Dim compareTo As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(filterWhere.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If compareTo.CanRead Then
                     Dim val As Object = compareTo.GetValue(item, Nothing)
                     
@@ -46,7 +46,7 @@ Public Class EquipaPedagogicaSintesesAvaliacaoCollection
                             ' and such items are removed. The values are compared as boxed
                             ' objects, so Equals also checks the type: an Integer 5 does not equal
                             ' a Long 5.
-                            If Not val.Equals(filterWhere.ParameterValue) Then
+                            If Not Object.Equals(val, filterWhere.ParameterValue) Then
                                 isMatch = True
                             End If
                             Exit Select

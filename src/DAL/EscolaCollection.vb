@@ -34,7 +34,7 @@ Public Class EscolaCollection
             For Each w As Where In wheres
                 Dim pass As Boolean = False
                 Dim propInfo As Reflection.PropertyInfo
-                propInfo = targetItem.GetType().GetProperty(w.ColumnName)
+                propInfo = targetItem.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                 If propInfo.CanRead Then
                     Dim colValue As Object = propInfo.GetValue(targetItem, Nothing)

@@ -27,7 +27,7 @@ Namespace DAL
                     remove = False
                     Dim p As System.Reflection.PropertyInfo
                     ' ColumnName is looked up as a property of the item, not as a database column.
-                    p = item.GetType.GetProperty(where.ColumnName)
+                    p = item.GetType.GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If p.CanRead Then
                         Dim itemValue As Object = p.GetValue(item, Nothing)
                         Select Case where.Comparison

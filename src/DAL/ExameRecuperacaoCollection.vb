@@ -38,14 +38,14 @@ Namespace DAL
                 For Each whereClause As Where In wheres
                     Dim shouldRemove As Boolean = False
                     ' ColumnName must match a property name on ExameRecuperacao.
-                    Dim p As System.Reflection.PropertyInfo = item.GetType().GetProperty(whereClause.ColumnName)
+                    Dim p As System.Reflection.PropertyInfo = item.GetType().GetProperty(whereClause.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                     If p.CanRead Then
                         Dim v As Object = p.GetValue(item, Nothing)
                         Select Case whereClause.Comparison
                             Case SubSonic.Comparison.Equals
                             
-                                If Not (v.Equals(whereClause.ParameterValue)) Then
+                                If Not (Object.Equals(v, whereClause.ParameterValue)) Then
                                     shouldRemove = True
                                 End If
 

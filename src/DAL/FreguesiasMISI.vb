@@ -23,14 +23,14 @@ Namespace DAL
 					Dim bMatch As Boolean = False
 					' The where's column name is looked up as a property name, so it must match a
 					' property name such as CodFreg.
-					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName)
+					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If prop.CanRead Then
 						Dim val = prop.GetValue(item, Nothing)
 						' Only Equals is applied here; a where with any other comparison never
 						' removes an item.
 						Select Case w.Comparison
 							Case Comparison.Equals
-								If Not val.Equals(w.ParameterValue) Then
+								If Not Object.Equals(val, w.ParameterValue) Then
 									bMatch = True
 								End If
 						End Select

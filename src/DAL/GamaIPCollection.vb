@@ -19,7 +19,7 @@ Namespace DAL
 				Dim item As GamaIP = Me(i)
 				For Each w As Where In wheres
 					Dim bMatch As Boolean = False
-					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName)
+					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If prop.CanRead Then
 						Dim val = prop.GetValue(item, Nothing)
 						Select Case w.Comparison

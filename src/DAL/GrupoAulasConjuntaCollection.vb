@@ -16,7 +16,7 @@ Public Class GrupoAulasConjuntaCollection
             For Each where As Where In wheres
                 Dim isMatch As Boolean = False
 
-                Dim pi As Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+                Dim pi As Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                 If pi.CanRead Then
                     Dim value As Object = pi.GetValue(item, Nothing)

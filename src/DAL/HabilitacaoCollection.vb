@@ -20,7 +20,7 @@ Public Class HabilitacaoCollection
             For Each wc In wheres
                 Dim found = False
 
-                Dim propinfo = obj.[GetType]().GetProperty(wc.ColumnName)
+                Dim propinfo = obj.[GetType]().GetProperty(wc.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If propinfo.CanRead Then
                     Dim value = propinfo.GetValue(obj, Nothing)
 

@@ -9,7 +9,7 @@ Public Class HabilitacoesRecorrenteCollection
             For Each _wh As SubSonic.Where In wheres
 				Dim _delete As Boolean = False
 				
-				Dim prop As System.Reflection.PropertyInfo = _hab_.GetType().GetProperty(_wh.ColumnName)
+				Dim prop As System.Reflection.PropertyInfo = _hab_.GetType().GetProperty(_wh.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 				If prop.CanRead Then
 					Dim val As Object = prop.GetValue(_hab_, Nothing)
 					' Only Equals conditions filter; any other comparison keeps the record.

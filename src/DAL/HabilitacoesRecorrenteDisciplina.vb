@@ -38,7 +38,7 @@ Public Class HabilitacoesRecorrenteDisciplinaCollection
                             ' Object.Equals on boxed values also compares types. An Integer
                             ' property holding 5 does not equal a Long parameter holding 5, so the
                             ' parameter must have the property's exact type.
-                            If Not val.Equals(Where.ParameterValue) Then
+                            If Not Object.Equals(val, Where.ParameterValue) Then
                                 remove = True
                             End If
                     End Select

@@ -510,13 +510,13 @@ Namespace DAL
 				' The criteria are combined with AND: failing any one of them removes the item.
 				For Each wh As Where In wheres
 					Dim removeItem As Boolean = False
-					Dim pi As PropertyInfo = logItem.GetType().GetProperty(wh.ColumnName)
+					Dim pi As PropertyInfo = logItem.GetType().GetProperty(wh.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If pi.CanRead Then
 						Dim val As Object = pi.GetValue(logItem, Nothing)
 						' Only Equals is checked. An item under any other comparison is kept.
 						Select Case wh.Comparison
 							Case Comparison.Equals
-								If Not val.Equals(wh.ParameterValue) Then
+								If Not Object.Equals(val, wh.ParameterValue) Then
 									removeItem = True
 								End If
 						End Select

@@ -34,7 +34,7 @@ Public Class InteracaoSIGELOGCollection
                             ' Object.Equals checks the type as well as the value. A boxed Integer
                             ' compared with a Long of the same number counts as a mismatch, and
                             ' the row is dropped.
-                            If Not val.Equals(_where.ParameterValue) Then
+                            If Not Object.Equals(val, _where.ParameterValue) Then
                                 found = true
                             End If
                     End Select

@@ -21,7 +21,7 @@ Public Class LicencaWebCollection
                 Dim found as Boolean = False
 
                 ' Use reflection to get the property on the object
-                Dim pi As System.Reflection.PropertyInfo = row.GetType().GetProperty(_where.ColumnName)
+                Dim pi As System.Reflection.PropertyInfo = row.GetType().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If pi.CanRead Then
                     Dim val As Object = pi.GetValue(row, Nothing)
                     Select Case _where.Comparison

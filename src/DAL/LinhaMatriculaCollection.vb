@@ -32,14 +32,14 @@ Public Class LinhaMatriculaCollection
 
                 Dim shouldDelete As Boolean = False
                 ' ColumnName must be a property name on LinhaMatricula.
-                Dim prop = obj.GetType().GetProperty(whr.ColumnName)
+                Dim prop = obj.GetType().GetProperty(whr.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                 If prop.CanRead Then
                     Dim val = prop.GetValue(obj, Nothing)
 
                     Select Case whr.Comparison
                         Case Comparison.Equals
-                            If Not val.Equals(whr.ParameterValue) Then shouldDelete = True
+                            If Not Object.Equals(val, whr.ParameterValue) Then shouldDelete = True
                     End Select
                 End If
 

@@ -30,13 +30,13 @@ Public Class LinhaMatriculaRegistoAvaliacaoCollection
             For Each whereClause As Where In Me.wheres
                 Dim shouldRemove As Boolean = False
                 ' The Where column name is looked up as a property name on the row type, so it
-                ' must match a property name, not the database column name.
-                Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(whereClause.ColumnName)
+                ' must match a property name, case aside.
+                Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(whereClause.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
                     Dim val As Object = prop.GetValue(item, Nothing)
                     Select Case whereClause.Comparison
                         Case Comparison.Equals
-                          If Not val.Equals(whereClause.ParameterValue) Then
+                          If Not Object.Equals(val, whereClause.ParameterValue) Then
                               shouldRemove = True
                           End If
                     End Select

@@ -25,7 +25,7 @@ Namespace DAL
 				Dim item As LinhaMatriculaModulo = Me(i)
 				For Each where As Where In wheres
 					Dim bit As Boolean = False
-					Dim propInfo as System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+					Dim propInfo as System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If propInfo.CanRead Then
 					Dim val As Object = propInfo.GetValue(item, Nothing)
 					' Only Equals conditions can remove an item. Other comparisons leave it in the

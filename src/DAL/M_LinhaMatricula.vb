@@ -34,9 +34,8 @@ Namespace DAL
                 For Each Where As Where In Me.wheres
                     Dim isMatch As Boolean = False
                     ' The clause's ColumnName is looked up as a property name through reflection,
-                    ' which is case-sensitive. It has to match a public property of the item
-                    ' exactly, not the database column name.
-                    Dim pi As PropertyInfo = item.GetType().GetProperty(Where.ColumnName)
+                    ' ignoring case. It has to match a public property of the item.
+                    Dim pi As PropertyInfo = item.GetType().GetProperty(Where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                     If pi.CanRead Then
                         Dim propValue As Object = pi.GetValue(item, Nothing)

@@ -14,8 +14,8 @@ Public Class MatriculaComportamentoAlunoCollection
     ''' <summary>
     ''' Removes, in place, every item that fails any Equals condition in Wheres, so the conditions
     ''' combine as AND, and returns this same collection. Conditions with any other comparison never
-    ''' remove an item. Each condition's ColumnName must exactly match the name of a readable
-    ''' property, case included, and that property's value must not be Nothing. The parameter must
+    ''' remove an item. Each condition's ColumnName must match the name of a readable
+    ''' property, case aside. The parameter must
     ''' have the same boxed type as the property: an Integer 5 does not equal a Long 5.
     ''' </summary>
     Public Function Filter() As MatriculaComportamentoAlunoCollection
@@ -25,14 +25,14 @@ Public Class MatriculaComportamentoAlunoCollection
             Dim item As MatriculaComportamentoAluno = Me(i - 1)
             For Each col As SubSonic.Where In Me.Wheres
                 Dim shouldRemove As Boolean = False
-                Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName)
+                Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
                     ' The nullable getters below turn NULL into 0 or 1900-01-01, so a condition on
                     ' 0 also keeps rows whose column is NULL.
                     Dim val As Object = prop.GetValue(item, Nothing)
                     Select Case col.Comparison
                         Case SubSonic.Comparison.Equals
-                            If Not val.Equals(col.ParameterValue) Then
+                            If Not Object.Equals(val, col.ParameterValue) Then
                                 shouldRemove = True
                             End If
                     End Select

@@ -11,7 +11,7 @@ Public Class MatriculaTransferidaCollection
     Inherits ActiveList(Of MatriculaTransferida, MatriculaTransferidaCollection)
     ''' <summary>
     ''' Drops, in place, any item failing an Equals condition, so conditions combine as AND.
-    ''' ColumnName must match the name of a readable property exactly, and the values must be of the
+    ''' ColumnName must match the name of a readable property, case aside, and the values must be of the
     ''' same type.
     ''' </summary>
     Public Function Filter() As MatriculaTransferidaCollection
@@ -20,7 +20,7 @@ Public Class MatriculaTransferidaCollection
             Dim item As MatriculaTransferida = Me(i - 1)
             For Each col As SubSonic.Where In Me.Wheres
                 Dim shouldRemove As Boolean = False
-                Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName)
+                Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
                     Dim val As Object = prop.GetValue(item, Nothing)
                     Select Case col.Comparison

@@ -30,7 +30,7 @@ Namespace DAL
 
                 For Each column As Where In Wheres
                     Dim remove As Boolean = False
-                    Dim prop As Reflection.PropertyInfo = item.GetType().GetProperty(column.ColumnName)
+                    Dim prop As Reflection.PropertyInfo = item.GetType().GetProperty(column.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                     If prop.CanRead Then
 

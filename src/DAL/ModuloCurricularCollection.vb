@@ -28,8 +28,8 @@ Namespace DAL
                     Dim compare As Object
                     Dim columnValue As Object
 
-                    ' ColumnName is matched case-sensitively as a property name.
-                    Dim prop As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName)
+                    ' ColumnName is matched as a property name, ignoring case.
+                    Dim prop As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If prop.CanRead Then
                         columnValue = prop.GetValue(item, Nothing)
                         compare = where.ParameterValue

@@ -21,8 +21,8 @@ Namespace DAL
                 Dim item As ModuloDisciplina = Me(i)
                 For Each Where As Where In wheres
                     Dim remove As Boolean = False
-                    ' Where.ColumnName must exactly match a property name on ModuloDisciplina.
-                    Dim pi As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(Where.ColumnName)
+                    ' Where.ColumnName must match a property name on ModuloDisciplina, case aside.
+                    Dim pi As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(Where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         Dim val As Object = pi.GetValue(item, Nothing)
                         Select Case Where.Comparison

@@ -28,7 +28,7 @@ Namespace DAL
                 For Each Where As Where In Me.wheres
                     Dim remove As Boolean = False
                     ' The condition's column name is looked up as a property name.
-                    Dim propInfo As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(Where.ColumnName)
+                    Dim propInfo As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(Where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                     If propInfo.CanRead Then
                         Dim value As Object = propInfo.GetValue(item, Nothing)

@@ -13,20 +13,20 @@ Public Class OfertaCurricularCollection
 
     ''' <summary>
     ''' Same in-place filter as NomeAnoEscolarCollection: walks backwards, removes any item failing
-    ''' an Equals clause, and needs clause column names that match OfertaCurricular property names
-    ''' exactly.
+    ''' an Equals clause, and needs clause column names that match OfertaCurricular property names,
+    ''' case aside.
     ''' </summary>
     Public Function Filter() As OfertaCurricularCollection
         For i As Integer = Me.Count - 1 To 0 Step -1
             Dim item As OfertaCurricular = Me(i)
             For Each whereClause As Where In Me.wheres
                 Dim removeItem As Boolean = False
-                Dim left As PropertyInfo = item.GetType().GetProperty(whereClause.ColumnName)
+                Dim left As PropertyInfo = item.GetType().GetProperty(whereClause.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If left.CanRead Then
                     Dim aValue As Object = left.GetValue(item, Nothing)
                     Select Case whereClause.Comparison
                         Case Comparison.Equals
-                            If Not aValue.Equals(whereClause.ParameterValue) Then removeItem = True
+                            If Not Object.Equals(aValue, whereClause.ParameterValue) Then removeItem = True
                     End Select
                 End If
                 If removeItem Then

@@ -26,12 +26,12 @@ Namespace DAL
 					Dim shouldRemove As Boolean = False
                     ' Each condition's column name must equal a public property name on
                     ' OfertaTurno, because it is resolved by reflection.
-                    Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName)
+                    Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If prop.CanRead Then
 						Dim value As Object = prop.GetValue(item, Nothing)
 						Select Case w.Comparison
 							Case SubSonic.Comparison.Equals
-								If (Not value.Equals(w.ParameterValue)) Then
+								If (Not Object.Equals(value, w.ParameterValue)) Then
 									shouldRemove = True
 								End If
 						End Select

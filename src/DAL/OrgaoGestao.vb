@@ -27,9 +27,8 @@ Namespace DAL
                 Dim item As OrgaoGestao = Me(i)
                 For Each whereItem As Where In Me.wheres
                     Dim compare As Boolean = False
-                    ' ColumnName is looked up as a property name on the record, not as a database
-                    ' column name.
-                    Dim pi = item.GetType().GetProperty(whereItem.ColumnName)
+                    ' ColumnName is looked up as a property name on the record, ignoring case.
+                    Dim pi = item.GetType().GetProperty(whereItem.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If (pi.CanRead) Then
                         Dim propValue = pi.GetValue(item, Nothing)
                         ' Only Equals can keep an item. Any other comparison leaves compare False,

@@ -29,7 +29,7 @@ Namespace DAL
                 For Each whereItem As Where In Me.wheres
                     Dim compare As Boolean = False
                     ' The condition's ColumnName must name a property of ParentescoMISI.
-                    Dim pi = item.GetType().GetProperty(whereItem.ColumnName)
+                    Dim pi = item.GetType().GetProperty(whereItem.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If (pi.CanRead) Then
                         Dim propValue = pi.GetValue(item, Nothing)
                         ' Comparisons other than Equals never set compare, so they always remove

@@ -21,12 +21,12 @@ Namespace DAL
                 Dim item As PenaDisciplinar = Me(i)
                 For Each whereItem As Where In Me.wheres
                     Dim compare As Boolean = False
-                    Dim pi = item.GetType().GetProperty(whereItem.ColumnName)
+                    Dim pi = item.GetType().GetProperty(whereItem.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If (pi.CanRead) Then
                         Dim propValue = pi.GetValue(item, Nothing)
                         Select Case whereItem.Comparison
                             Case SubSonic.Comparison.Equals
-                                compare = propValue.Equals(whereItem.ParameterValue)
+                                compare = Object.Equals(propValue, whereItem.ParameterValue)
                         End Select
                     End If
                     If compare = False Then

@@ -35,14 +35,13 @@ Public Class PerfilCollection
             For Each where As Where In wheres
                 Dim remove As Boolean = False
                 ' The property is found by reflection from the where's column name, so that name
-                ' must match a public property of Perfil. GetProperty without binding flags
-                ' matches case exactly.
-                Dim prop = item.[GetType]().GetProperty(where.ColumnName)
+                ' must match a public property of Perfil. The lookup ignores case.
+                Dim prop = item.[GetType]().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
                     Dim val = prop.GetValue(item, Nothing)
                     Select Case where.Comparison
                         Case Comparison.Equals
-                            If (val.Equals(where.ParameterValue)) = False Then
+                            If (Object.Equals(val, where.ParameterValue)) = False Then
                                 remove = True
                             End If
                     End Select

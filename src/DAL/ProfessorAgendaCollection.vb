@@ -31,7 +31,7 @@ Public Class ProfessorAgendaCollection
             Dim item As ProfessorAgenda = Me(i)
             For Each where As Where In wheres
                 Dim remove As Boolean = False
-                Dim prop = item.[GetType]().GetProperty(where.ColumnName)
+                Dim prop = item.[GetType]().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
                     Dim val = prop.GetValue(item, Nothing)
                     Select Case where.Comparison

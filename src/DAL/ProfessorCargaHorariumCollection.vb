@@ -30,8 +30,8 @@ Public Class ProfessorCargaHorariumCollection
             For Each wh As Where In wheres
                 Dim compare As Boolean = False
                 ' Where.ColumnName must match a public property name of ProfessorCargaHorarium.
-                ' GetProperty is case-sensitive here and returns Nothing when no property matches.
-                Dim pi As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(wh.ColumnName)
+                ' GetProperty ignores case here and returns Nothing when no property matches.
+                Dim pi As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(wh.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If pi.CanRead Then
                     Dim val As Object = pi.GetValue(item, Nothing)
                     ' Only Equals conditions can remove an item; any other comparison leaves the

@@ -11,7 +11,7 @@ Public Class ProfessorCollection
             Dim item As Professor = Me(i)
             For Each _where As Where In wheres
                 Dim removeItem As Boolean = False
-                Dim p As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(_where.ColumnName)
+                Dim p As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                 If p.CanRead Then
                     Dim val As Object = p.GetValue(item, Nothing)

@@ -24,7 +24,7 @@ Namespace DAL
 				tmp = Me(i)
 				For Each where As SubSonic.Where In Me.wheres
 					Dim isMatch As Boolean = False
-					Dim item As System.Reflection.PropertyInfo = tmp.GetType().GetProperty(where.ColumnName)
+					Dim item As System.Reflection.PropertyInfo = tmp.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If item.CanRead Then
 						Dim val As Object = item.GetValue(tmp, Nothing)
 						Select Case where.Comparison

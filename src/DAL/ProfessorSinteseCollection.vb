@@ -36,7 +36,7 @@ Public Class ProfessorSinteseCollection
             Dim item As ProfessorSintese = Me(i)
             For Each where As Where In wheres
                 Dim shouldRemove As Boolean = False
-                Dim p As PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+                Dim p As PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                 If p.CanRead Then
                     Dim val As Object = p.GetValue(item, Nothing)

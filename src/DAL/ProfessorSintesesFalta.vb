@@ -32,7 +32,7 @@ Public Class ProfessorSintesesFaltaCollection
 
                 ' The criterion's ColumnName is used as a .NET property name of the item, so it
                 ' has to match a property name of this class.
-                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName)
+                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If pi.CanRead Then
                     Dim propVal As Object = pi.GetValue(item, Nothing)
                     Select Case test.Comparison
@@ -40,7 +40,7 @@ Public Class ProfessorSintesesFaltaCollection
                             ' Object.Equals on the boxed value is type-sensitive: an Integer
                             ' property holding 5 is not equal to a Long 5, so the criterion value
                             ' must have the property's exact type.
-                            If Not propVal.Equals(test.ParameterValue) Then
+                            If Not Object.Equals(propVal, test.ParameterValue) Then
                                 found = True
                             End If
                     End Select

@@ -14,14 +14,14 @@ Public Class ProfessorSumarioApagadoCollection
             Dim item As ProfessorSumarioApagado = Me(i)
             For Each test As Where In wheres
                 Dim check = False
-                Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName)
+                Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
                     Dim itemValue As Object = prop.GetValue(item, Nothing)
                     ' Comparisons other than Equals leave check False, so they never remove an
                     ' item.
                     Select Case test.Comparison
                         Case Comparison.Equals
-                            If Not itemValue.Equals(test.ParameterValue) Then check = True
+                            If Not Object.Equals(itemValue, test.ParameterValue) Then check = True
                     End Select
                 End If
                 If check Then

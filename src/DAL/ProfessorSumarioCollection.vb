@@ -28,14 +28,14 @@ Public Class ProfessorSumarioCollection
             For Each test As SubSonic.Where In wheres
                 Dim found As Boolean = False
 
-                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName)
+                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If pi.CanRead Then
                     Dim propVal As Object = pi.GetValue(item, Nothing)
                     Select Case test.Comparison
                         Case SubSonic.Comparison.Equals
                             ' Object.Equals is type-sensitive, so the criterion value must have
                             ' the property's exact type.
-                            If Not propVal.Equals(test.ParameterValue) Then
+                            If Not Object.Equals(propVal, test.ParameterValue) Then
                                 found = True
                             End If
                     End Select

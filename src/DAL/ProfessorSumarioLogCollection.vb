@@ -20,7 +20,7 @@ Public Class ProfessorSumarioLogCollection
             For Each col As SubSonic.Where In wheres
                 Dim compare As Boolean = False
                 Dim val As Object
-                Dim propInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName)
+                Dim propInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If propInfo.CanRead Then
                     val = propInfo.GetValue(item, Nothing)
 

@@ -41,7 +41,7 @@ Namespace DAL
 						' it never removes an item.
 						Select Case where.Comparison
 							Case SubSonic.Comparison.Equals
-								If Not val.Equals(where.ParameterValue) Then
+								If Not Object.Equals(val, where.ParameterValue) Then
 									remove = True
 								End If
 							'Other cases can be added here

@@ -28,14 +28,14 @@ Namespace DAL
 				Dim item As ProfissaoMISI = Me(i)
 				For Each where As SubSonic.Where In Me.wheres
 					Dim remove As Boolean = False
-					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					' Property named by the condition's column name, read by reflection.
 					If prop.CanRead Then
 						Dim val As Object = prop.GetValue(item, Nothing)
 						' Only Equals removes items. Other comparisons never do.
 						Select Case where.Comparison
 							Case SubSonic.Comparison.Equals
-								If Not val.Equals(where.ParameterValue) Then
+								If Not Object.Equals(val, where.ParameterValue) Then
 									remove = True
 								End If
 							'Other cases can be added here

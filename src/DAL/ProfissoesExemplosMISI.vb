@@ -26,7 +26,7 @@ Public Class ProfissoesExemplosMISICollection
             For Each w As Where In wheres
                 Dim remove As Boolean = False
                 ' The where's ColumnName is looked up as a property name on the item.
-                Dim [property] As Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName)
+                Dim [property] As Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If [property].CanRead Then
                     Dim value As Object = [property].GetValue(item, Nothing)
                     Select Case w.Comparison

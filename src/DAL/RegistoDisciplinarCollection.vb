@@ -21,12 +21,12 @@ Public Class RegistoDisciplinarCollection
             
             For Each w As Where In wheres
                 Dim remove As Boolean = False
-                Dim [property] As Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName)
+                Dim [property] As Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If [property].CanRead Then
                     Dim value As Object = [property].GetValue(item, Nothing)
                     Select Case w.Comparison
                         Case SubSonic.Comparison.Equals
-                            If Not value.Equals(w.ParameterValue) Then
+                            If Not Object.Equals(value, w.ParameterValue) Then
                                 remove = True
                             End If
                     End Select

@@ -26,7 +26,7 @@ Namespace DAL
                 For Each condition As Where In Me.wheres
                     Dim remove As Boolean = False
                     ' If we can read the property value, get it here.
-                    Dim property_ As System.Reflection.PropertyInfo = item.GetType().GetProperty(condition.ColumnName)
+                    Dim property_ As System.Reflection.PropertyInfo = item.GetType().GetProperty(condition.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If property_.CanRead Then
                         Dim columnValue As Object = property_.GetValue(item, Nothing)
                         Select Case condition.Comparison

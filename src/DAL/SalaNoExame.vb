@@ -27,7 +27,7 @@ Namespace DAL
                     Dim remove As Boolean = False
 					' Each condition's column name is looked up by reflection as a property name
 					' on the item.
-					Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(Where.ColumnName)
+					Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(Where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If pi.CanRead Then
 						Dim value As Object = pi.GetValue(item, Nothing)
 						' Only equality is evaluated. A condition with any other comparison never

@@ -65,7 +65,7 @@ Namespace DAL
 							Case Comparison.Equals
 								' Equals also compares types, so a boxed Integer 1 does not equal
 								' a Long 1 and the item is removed.
-								If Not val.Equals(test.ParameterValue) Then
+								If Not Object.Equals(val, test.ParameterValue) Then
 									remove = True
 								End If
 						End Select

@@ -23,16 +23,16 @@ Namespace DAL
 			' visited.
 			For i As Integer = Count - 1 To 0 Step -1
 				Dim item As SistemaSaude = Me(i)
-				' Only Equals conditions remove items, and ColumnName is matched case-sensitively
-				' against property names.
+				' Only Equals conditions remove items, and ColumnName is matched against property
+				' names ignoring case.
 				For Each test As Where In wheres
 					Dim remove As Boolean = False
-					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName)
+					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If prop.CanRead Then
 						Dim val As Object = prop.GetValue(item, Nothing)
 						Select Case test.Comparison
 							Case Comparison.Equals
-								If Not val.Equals(test.ParameterValue) Then
+								If Not Object.Equals(val, test.ParameterValue) Then
 									remove = True
 								End If
 						End Select

@@ -21,7 +21,7 @@ Public Class SituacaoMatriculaNivelEnsinoCollection
             For Each condition As Where In Me.wheres
                 Dim shouldRemove As Boolean = False
 
-                Dim property_info As Reflection.PropertyInfo = entry.GetType().GetProperty(condition.ColumnName)
+                Dim property_info As Reflection.PropertyInfo = entry.GetType().GetProperty(condition.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If property_info.CanRead Then
                     Dim value As Object = property_info.GetValue(entry, Nothing)
                     Select Case condition.Comparison

@@ -21,8 +21,8 @@ Namespace DAL
                 Dim item As SumarioDTurmaDCurso = Me(i)
                 For Each col As SubSonic.Where In Me.wheres
                     Dim PaFilterOk As Boolean = False
-                    ' ColumnName must match a property name on the item exactly, including case.
-                    Dim CampoInspecionado As PropertyInfo = item.GetType().GetProperty(col.ColumnName)
+                    ' ColumnName must match a property name on the item, case aside.
+                    Dim CampoInspecionado As PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If CampoInspecionado.CanRead Then
                         Dim ValorInspecionado = CampoInspecionado.GetValue(item, Nothing)
 

@@ -16,7 +16,7 @@ Public Class T_Codigos_PostaiCollection
       For Each condition As Where In Me.wheres
         Dim shouldRemove As Boolean = False
         Dim compareTo As Object
-        Dim prop As Reflection.PropertyInfo = item.GetType().GetProperty(condition.ColumnName)
+        Dim prop As Reflection.PropertyInfo = item.GetType().GetProperty(condition.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
         If prop.CanRead Then
           compareTo = prop.GetValue(item, Nothing)

@@ -46,7 +46,7 @@ Namespace DAL
                             Case SubSonic.Comparison.Equals
                                 ' Object.Equals on boxed values also compares types. An Integer
                                 ' property does not equal a Long parameter, even when both hold 5.
-                                If Not val.Equals(colValue.ParameterValue) Then
+                                If Not Object.Equals(val, colValue.ParameterValue) Then
                                     removeItem = True
                                 End If
                         End Select

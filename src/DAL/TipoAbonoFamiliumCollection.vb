@@ -30,12 +30,12 @@ Namespace DAL
                 Dim item As TipoAbonoFamilium = Me(i)
                 For Each colValue As SubSonic.Where In Me.wheres
                     Dim removeItem As Boolean = False
-                    Dim property1 As Reflection.PropertyInfo = GetType(TipoAbonoFamilium).GetProperty(colValue.ColumnName)
+                    Dim property1 As Reflection.PropertyInfo = GetType(TipoAbonoFamilium).GetProperty(colValue.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If property1.CanRead Then
                         Dim val As Object = property1.GetValue(item, Nothing)
                         Select Case colValue.Comparison
                             Case SubSonic.Comparison.Equals
-                                If Not val.Equals(colValue.ParameterValue) Then
+                                If Not Object.Equals(val, colValue.ParameterValue) Then
                                     removeItem = True
                                 End If
                         End Select

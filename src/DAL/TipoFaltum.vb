@@ -35,9 +35,9 @@ Namespace DAL
 				Dim item As TipoFaltum = Me(i)
 				For Each whereItem As Where In wheres
 					Dim remove As Boolean = False
-					' The Where column name is looked up as a property name, case-sensitively. It
-					' must be "Pk_TipoFalta", not the database name "PK_TipoFalta".
-					Dim property_local As PropertyInfo = item.[GetType]().GetProperty(whereItem.ColumnName)
+					' The Where column name is looked up as a property name, ignoring case, so the
+					' database name "PK_TipoFalta" finds "Pk_TipoFalta".
+					Dim property_local As PropertyInfo = item.[GetType]().GetProperty(whereItem.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If property_local.CanRead Then
 						Dim value As Object = property_local.GetValue(item, Nothing)
 						Select case whereItem.Comparison

@@ -25,14 +25,14 @@ Namespace DAL
 		''' <returns>The filtered collection.</returns>
 		Public Function Filter() As TipoVacinaCollection
 			' Reverse order keeps indexes valid while items are removed. Only Equals clauses
-			' remove items, and each where's ColumnName must be an exact property name.
+			' remove items, and each where's ColumnName must be a property name, case aside.
 			For i As Integer = Me.Count - 1 To 0 Step -1
 				Dim item As TipoVacina = Me(i)
 				Dim shouldRemove As Boolean = False
 				For Each col As SubSonic.Where In Me.wheres
 					Dim compareTo As Object = Nothing
 
-					Dim _p As Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName)
+					Dim _p As Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If _p.CanRead Then
 						compareTo = _p.GetValue(item, Nothing)
 						Select Case col.Comparison

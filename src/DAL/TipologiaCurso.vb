@@ -43,7 +43,7 @@ Namespace DAL
 							case  Comparison.Equals
 							' Boxed Equals also compares types, so the parameter must have the
 							' property's type.
-							If Not value.Equals(whereItem.ParameterValue) Then remove = True
+							If Not Object.Equals(value, whereItem.ParameterValue) Then remove = True
 						End Select
 					End If
 					If remove Then

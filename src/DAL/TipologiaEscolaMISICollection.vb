@@ -31,7 +31,7 @@ Namespace DAL
 				Dim item As TipologiaEscolaMISI = Me(i)
 				For Each whereItem As Where In wheres
 					Dim remove As Boolean = False
-					Dim property_local As PropertyInfo = item.[GetType]().GetProperty(whereItem.ColumnName)
+					Dim property_local As PropertyInfo = item.[GetType]().GetProperty(whereItem.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If property_local.CanRead Then
 						Dim value As Object = property_local.GetValue(item, Nothing)
 						Select case whereItem.Comparison

@@ -19,12 +19,12 @@ Namespace DAL
                 Dim item As Turma = Me(i)
                 For Each where As Where In Me.wheres
                     Dim IsMatch As Boolean = True
-                    Dim propInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+                    Dim propInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If propInfo.CanRead Then
                         Dim val As Object = propInfo.GetValue(item, Nothing)
                         Select Case where.Comparison
                             Case Comparison.Equals
-                                IsMatch = val.Equals(where.ParameterValue)
+                                IsMatch = Object.Equals(val, where.ParameterValue)
                         End Select
                     End If
                     ' An item must match every where clause; the first miss removes it. Only

@@ -35,7 +35,7 @@ Namespace DAL
                         Dim val As Object = pi.GetValue(item, Nothing)
                         Select Case where.Comparison
                             Case  Comparison.Equals
-                            If Not val.Equals(where.ParameterValue) Then
+                            If Not Object.Equals(val, where.ParameterValue) Then
                                 match=True
                             End If
                         End Select

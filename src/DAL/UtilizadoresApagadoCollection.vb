@@ -24,7 +24,7 @@ Namespace DAL
                 Dim item As UtilizadoresApagado = Me(i)
                 For Each where As SubSonic.Where In wheres
                     Dim match As Boolean = False
-                    Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+                    Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         Dim val As Object = pi.GetValue(item, Nothing)
                         Select Case where.Comparison

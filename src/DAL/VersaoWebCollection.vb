@@ -28,7 +28,7 @@ Namespace DAL
                 For Each where As Where In wheres
                     remove = False
                     ' ColumnName is looked up as a property name on the item.
-                    Dim p As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+                    Dim p As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If p.CanRead Then
                         Dim itemValue As Object = p.GetValue(item, Nothing)
                         Select Case where.Comparison

@@ -12,7 +12,7 @@ Public Class EmailApagadoCollection
             Dim item As EmailApagado = Me(i)
             For Each col As SubSonic.Where In wheres
                 Dim remove As Boolean = False
-                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName)
+                Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If pi.CanRead Then
                     Dim val As Object = pi.GetValue(item, Nothing)
                     ' Only Equals conditions can drop an item; other comparisons keep it.

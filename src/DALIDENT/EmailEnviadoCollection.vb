@@ -17,7 +17,7 @@ Namespace DALIDENT
 				Dim item = Me(i)
 				For Each w As Where In wheres
 					Dim isMatch = False
-					Dim pi = item.GetType().GetProperty(w.ColumnName)
+					Dim pi = item.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If pi.CanRead Then
 						Dim propVal = pi.GetValue(item, Nothing)
 						Dim val = w.ParameterValue

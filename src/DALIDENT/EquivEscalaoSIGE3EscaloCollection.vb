@@ -21,7 +21,7 @@ Public Class EquivEscalaoSIGE3EscaloCollection
             Dim item As EquivEscalaoSIGE3Escalo = Me(i)
             For Each colFilter As SubSonic.Where In wheres
                 Dim remove As Boolean = False
-                Dim pi As PropertyInfo = item.GetType().GetProperty(colFilter.ColumnName)
+                Dim pi As PropertyInfo = item.GetType().GetProperty(colFilter.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If (pi.CanRead) Then
                     Dim val As Object = pi.GetValue(item, Nothing)
                     Select Case colFilter.Comparison

@@ -29,7 +29,7 @@ Public Class IdentAlunoCollection
 			' criterion. The collection is filtered in place.
 			For Each where As Where In Me.wheres
 				Dim bRemove As Boolean = False
-				Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+				Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 				If pi.CanRead Then
 					Dim val As Object = pi.GetValue(item, Nothing)
 					Select Case where.Comparison

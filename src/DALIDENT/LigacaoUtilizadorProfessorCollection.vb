@@ -27,12 +27,12 @@ Namespace DALIDENT
 
                 For Each col As SubSonic.Where In Me.wheres
                     Dim remove As Boolean = False
-                    Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName)
+                    Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         Dim val As Object = pi.GetValue(item, Nothing)
                         Select Case col.Comparison
                             Case Comparison.Equals
-                                If Not val.Equals(col.ParameterValue) Then
+                                If Not Object.Equals(val, col.ParameterValue) Then
                                     remove = True
                                 End If
                         End Select

@@ -27,13 +27,13 @@ Public Class NotificacaoApagadaProfessorLogCollection
             For Each where As SubSonic.Where In Me.wheres
                 Dim isMatch As Boolean = False
 
-                Dim pi As Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName)
+                Dim pi As Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If pi.CanRead Then
                     Dim propertyValue As Object = pi.GetValue(item, Nothing)
 
                     Select Case where.Comparison
                         Case SubSonic.Comparison.Equals
-                            If Not propertyValue.Equals(where.ParameterValue) Then
+                            If Not Object.Equals(propertyValue, where.ParameterValue) Then
                                 isMatch = True
                             End If
                     End Select

@@ -20,14 +20,14 @@ Public Class NotificacaoProfessorCollection
 
             For Each colWhere As Where In wheres
                 Dim bRemove As Boolean = False
-                Dim pInfo As Reflection.PropertyInfo = obj.GetType().GetProperty(colWhere.ColumnName)
+                Dim pInfo As Reflection.PropertyInfo = obj.GetType().GetProperty(colWhere.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If pInfo.CanRead Then
                     Dim val As Object = pInfo.GetValue(obj, Nothing)
 
                     ' Only equality conditions remove items; other comparisons keep them.
                     Select Case colWhere.Comparison
                         Case Comparison.Equals
-                            If Not val.Equals(colWhere.ParameterValue) Then
+                            If Not Object.Equals(val, colWhere.ParameterValue) Then
                                 bRemove = True
                             End If
                     End Select

@@ -18,7 +18,7 @@ Public Function Filter() As PreInscricaoAlunoCollection
         
         For Each wt As Where In Me.wheres
             Dim found As Boolean = False
-            Dim p As Reflection.PropertyInfo = item.GetType().GetProperty(wt.ColumnName)
+            Dim p As Reflection.PropertyInfo = item.GetType().GetProperty(wt.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
             If p.CanRead Then
                 Dim propVal As Object = p.GetValue(item, Nothing)

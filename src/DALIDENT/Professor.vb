@@ -38,15 +38,15 @@ Namespace DALIDENT
                 For Each Where As SubSonic.Where In Me.wheres
                     Dim bRemove As Boolean = False
                     ' The clause's column name is looked up by reflection as a public property
-                    ' name on the item. It must therefore match a Professor property name exactly,
-                    ' not the database column name.
-                    Dim columnValue As Object = item.GetType().GetProperty(Where.ColumnName).GetValue(item, Nothing)
+                    ' name on the item, ignoring case. It must therefore match a Professor property
+                    ' name.
+                    Dim columnValue As Object = item.GetType().GetProperty(Where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance).GetValue(item, Nothing)
                     Select Case Where.Comparison
                         Case SubSonic.Comparison.Equals
                             ' Object.Equals also compares the runtime type. A boxed Integer
                             ' parameter does not equal a Long value of the same number, and vice
                             ' versa.
-                            If Not columnValue.Equals(Where.ParameterValue) Then
+                            If Not Object.Equals(columnValue, Where.ParameterValue) Then
                                 bRemove = True
                             End If
                     End Select

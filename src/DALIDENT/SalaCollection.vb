@@ -30,7 +30,7 @@ Namespace DALIDENT
                 Dim item As Sala = Me(i) 
                 For Each Where As Where In Me.wheres
                     Dim bRemove As Boolean= False
-                    Dim columnValue as Object = item.GetType.GetProperty(Where.ColumnName).GetValue(item,nothing)
+                    Dim columnValue as Object = item.GetType.GetProperty(Where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance).GetValue(item,nothing)
                     Select Case Where.Comparison
                         Case SubSonic.Comparison.Equals
                           If Not Object.Equals(columnValue, Where.ParameterValue) Then bRemove = True

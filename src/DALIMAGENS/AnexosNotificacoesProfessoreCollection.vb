@@ -27,12 +27,12 @@ Namespace DALIMAGENS
                 Dim o As AnexosNotificacoesProfessore = Me(i)
                 For Each w As SubSonic.Where In Me.wheres
                     Dim removeItem As Boolean = False
-                    Dim pi As System.Reflection.PropertyInfo = o.GetType().GetProperty(w.ColumnName)
+                    Dim pi As System.Reflection.PropertyInfo = o.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         Dim propertyValue As Object = pi.GetValue(o, Nothing)
                         Select Case w.Comparison
                             Case SubSonic.Comparison.Equals
-                                If Not propertyValue.Equals(w.ParameterValue) Then
+                                If Not Object.Equals(propertyValue, w.ParameterValue) Then
                                     removeItem = True
                                 End If
                         End Select

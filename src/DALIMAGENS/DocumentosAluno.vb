@@ -27,7 +27,7 @@ Public Class DocumentosSumariosRecorrenteCollection
 			Dim remove As Boolean = False
 			For Each test As Where In wheres
 				remove = False
-				Dim compareTo As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName)
+				Dim compareTo As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 				
 				If compareTo.CanRead Then
 					' Only Comparison.Equals is evaluated. Any other comparison leaves remove

@@ -27,8 +27,8 @@ Namespace DALIMAGENS
                 For Each where As SubSonic.Where In Me.wheres
                     Dim remove As Boolean = False
                     ' The property is found by the where's column name, so the property and column
-                    ' names must match.
-                    Dim prop = item.GetType().GetProperty(where.ColumnName)
+                    ' names must match apart from case.
+                    Dim prop = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If prop.CanRead Then
                         Dim value = prop.GetValue(item, Nothing)
                         Select Case where.Comparison

@@ -17,14 +17,14 @@ Public Class EmailEnviadoAnexoCollection
 
             For Each _where As Where In Me.wheres
                 Dim remove As Boolean = False
-                Dim p As System.Reflection.PropertyInfo = GetType(EmailEnviadoAnexo).GetProperty(_where.ColumnName)
+                Dim p As System.Reflection.PropertyInfo = GetType(EmailEnviadoAnexo).GetProperty(_where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                 If p.CanRead Then
                     Dim itemValue As Object = p.GetValue(item, Nothing)
                     ' Only Equals criteria can remove items; other comparisons keep them.
                     Select Case _where.Comparison
                         Case Comparison.Equals
-                            If Not itemValue.Equals(_where.ParameterValue) Then
+                            If Not Object.Equals(itemValue, _where.ParameterValue) Then
                                 remove = True
                             End If
                     End Select

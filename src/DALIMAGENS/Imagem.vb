@@ -38,9 +38,9 @@ Public Class ImagemCollection
                     Select Case _where.Comparison
                         Case Comparison.Equals
                             ' Boxed Equals compares type as well as value: Integer 5 does not
-                            ' equal Long 5, and a Byte() matches only the same array instance. The
-                            ' property value must not be Nothing. Fk_Aluno reads NULL as 0.
-                            If Not val.Equals(_where.ParameterValue) Then
+                            ' equal Long 5, and a Byte() matches only the same array instance.
+                            ' Fk_Aluno reads NULL as 0.
+                            If Not Object.Equals(val, _where.ParameterValue) Then
                                 remove = True
                             End If
                     End Select

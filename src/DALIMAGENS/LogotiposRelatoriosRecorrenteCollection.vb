@@ -26,7 +26,7 @@ Public Class LogotiposRelatoriosRecorrenteCollection
             Dim item As LogotiposRelatoriosRecorrente = Me(i)
             For Each _where As Where In wheres
                 Dim remove As Boolean = False
-                Dim p As PropertyInfo = item.GetType().GetProperty(_where.ColumnName)
+                Dim p As PropertyInfo = item.GetType().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If p.CanRead Then
                     Dim val As Object = p.GetValue(item, Nothing)
                     Select Case _where.Comparison
