@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Threading
 Imports QuabeTro.Actualizacao
 Imports QuabeTro.SubSonicHelper.ConnString
 Imports Xunit
@@ -222,6 +223,9 @@ Public Class MisiTests
         Livro(caminho, "MISI_Agrupamentos")
         X("INSERT INTO D_EscolasMISI (Cod_Escola, Agrup_ID, Nome, Sede, Freguesia) VALUES (1234567, 170099, 'Escola Secundária', 'N', 'Pena'); INSERT INTO D_EscolasMISI (Cod_Escola, Nome) VALUES (1111111, 'Escola fechada')")
         X("INSERT INTO D_AgrupamentosMISI (Cod_Agrupamento, Nome_Agrupamento) VALUES (170001, 'Agrupamento de Escolas de Camões'); INSERT INTO D_AgrupamentosMISI (Cod_Agrupamento, Nome_Agrupamento) VALUES (170099, 'Agrupamento extinto')")
+        ' Rows that an earlier failed run left in the staging tables take no part.
+        X("CREATE TABLE D_EscolasMISI_TMP (Cod_Escola INT NULL, Agrup_ID INT NULL, Nome VARCHAR(255) NULL, Sede VARCHAR(50) NULL, Freguesia VARCHAR(50) NULL); INSERT INTO D_EscolasMISI_TMP (Cod_Escola, Nome) VALUES (1111111, 'Escola fechada')")
+        X("CREATE TABLE D_AgrupamentosMISI_TMP (Cod_Agrupamento INT NULL, Nome_Agrupamento VARCHAR(255) NULL); INSERT INTO D_AgrupamentosMISI_TMP (Cod_Agrupamento, Nome_Agrupamento) VALUES (170099, 'Agrupamento extinto')")
 
         Actualizacoes_MISI.VerificaEscolasMISI(7654321, True, caminho)
         Actualizacoes_MISI.VerificaAgrupamentosMISI(170002, True, caminho)
@@ -283,18 +287,28 @@ Public Class MisiTests
     Public Sub AWorkbookWithoutTheSheetIsLoggedInTheReturnedErrorList()
         Dim caminho As String = Site()
         Livro(caminho, "MISI_EscolasPrivadas", "MISI_Agrupamentos")
+        Livro(caminho, "MISI_Escolas", "MISI_Agrupamentos")
         X("INSERT INTO D_EscolasPrivadoMISI (Codigo, Designacao, DRE) VALUES ('0001234', 'Colégio', 'Lisboa')")
+        X("INSERT INTO D_EscolasMISI (Cod_Escola, Nome) VALUES (1234567, 'Escola Secundária de Camões')")
         ' A host reads the errors in the list that its update run returned; that run fails at once here.
         X("DROP TABLE D_Configuracao")
         Dim erros As List(Of String) = New ActualizacaoService().FazActualizacoesWeb(1, "2015.121", caminho)
+        ' The run of another request, on its own thread, keeps its errors to itself.
+        Dim outro As New Thread(Sub() Call New ActualizacaoService().FazActualizacoesWeb(1, "2015.121", caminho))
+        outro.Start()
+        outro.Join()
 
         Actualizacoes_Excel.ColocaEscolasPrivadasMISI(True, caminho)
+        Actualizacoes_Excel.ActualizaEscolasMISI(True, caminho)
         Directory.Delete(caminho, True)
 
-        Assert.Equal(2, erros.Count)
+        Assert.Equal(3, erros.Count)
         Assert.Contains("Coloca Escolas Privadas MISI", erros(1))
         Assert.Contains("MISI_EscolasPrivadas$", erros(1))
+        Assert.Contains("MISI_Escolas$", erros(2))
         Assert.Equal({"0001234|Colégio|Lisboa"}, Linhas("SELECT Codigo, Designacao, DRE FROM D_EscolasPrivadoMISI"))
+        ' A sheet that could not be read deletes no school.
+        Assert.Equal({"1234567|Escola Secundária de Camões"}, Linhas("SELECT Cod_Escola, Nome FROM D_EscolasMISI"))
     End Sub
 
 End Class

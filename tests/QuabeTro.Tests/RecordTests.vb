@@ -77,13 +77,17 @@ Public Class RecordTests
 
     <Fact>
     Public Sub CollectionWhereLoadReturnsOnlyTheMatchingRows()
-        NovoCurso("Curso da Escola 71 A", 71).Save("ana")
+        Dim comPortaria As DAL.Curso = NovoCurso("Curso da Escola 71 A", 71)
+        comPortaria.Portaria = "Portaria 1"
+        comPortaria.Save("ana")
         NovoCurso("Curso da Escola 71 B", 71).Save("ana")
         NovoCurso("Curso da Escola 72", 72).Save("ana")
 
         Dim lista As DAL.CursoCollection = New DAL.CursoCollection().Where(DAL.Curso.Columns.Fk_Escola, 71).Load()
         Assert.Equal(2, lista.Count)
         Assert.All(lista, Sub(c) Assert.Equal(71, c.Fk_Escola))
+        ' Filter narrows the loaded list in memory by the columns' own names, past a course without Portaria.
+        Assert.Equal({"Curso da Escola 71 A"}, lista.Where(DAL.Curso.Columns.Portaria, "Portaria 1").Filter().Select(Function(c) c.Nome))
     End Sub
 
     <Fact>
