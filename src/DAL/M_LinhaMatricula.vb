@@ -32,23 +32,21 @@ Namespace DAL
                 ' it any further. With no where clauses the loop body never runs and every item is
                 ' kept.
                 For Each Where As Where In Me.wheres
-                    Dim isMatch As Boolean = False
+                    Dim isMatch As Boolean = True
                     ' The clause's ColumnName is looked up as a property name through reflection,
                     ' ignoring case. It has to match a public property of the item.
                     Dim pi As PropertyInfo = item.GetType().GetProperty(Where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                     If pi.CanRead Then
                         Dim propValue As Object = pi.GetValue(item, Nothing)
-                        ' Only Comparison.Equals can set isMatch. Under any other comparison
-                        ' isMatch stays False, so the item is removed.
+                        ' Only Comparison.Equals is checked. Under any other comparison isMatch
+                        ' stays True, so the item is kept.
                         Select Case Where.Comparison
                             Case Comparison.Equals
                                 ' The comparison uses Object.Equals, so the boxed types must agree
                                 ' as well as the values. For example, an Integer property never
                                 ' equals a Long parameter holding the same number.
-                                If Object.Equals(propValue, Where.ParameterValue) Then
-                                    isMatch = True
-                                End If
+                                isMatch = Object.Equals(propValue, Where.ParameterValue)
                         End Select
                     End If
                     If isMatch = False Then

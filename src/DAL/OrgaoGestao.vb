@@ -26,13 +26,13 @@ Namespace DAL
             For i As Integer = Me.Count - 1 To 0 Step -1
                 Dim item As OrgaoGestao = Me(i)
                 For Each whereItem As Where In Me.wheres
-                    Dim compare As Boolean = False
+                    Dim compare As Boolean = True
                     ' ColumnName is looked up as a property name on the record, ignoring case.
                     Dim pi = item.GetType().GetProperty(whereItem.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If (pi.CanRead) Then
                         Dim propValue = pi.GetValue(item, Nothing)
-                        ' Only Equals can keep an item. Any other comparison leaves compare False,
-                        ' and the item is removed.
+                        ' Only Equals can remove an item. Any other comparison leaves compare True,
+                        ' and the item is kept.
                         Select Case whereItem.Comparison
                             Case SubSonic.Comparison.Equals
                                 ' Equals on boxed values also compares types. For example, an

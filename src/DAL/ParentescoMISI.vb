@@ -27,13 +27,12 @@ Namespace DAL
             For i As Integer = Me.Count - 1 To 0 Step -1
                 Dim item As ParentescoMISI = Me(i)
                 For Each whereItem As Where In Me.wheres
-                    Dim compare As Boolean = False
+                    Dim compare As Boolean = True
                     ' The condition's ColumnName must name a property of ParentescoMISI.
                     Dim pi = item.GetType().GetProperty(whereItem.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If (pi.CanRead) Then
                         Dim propValue = pi.GetValue(item, Nothing)
-                        ' Comparisons other than Equals never set compare, so they always remove
-                        ' the item.
+                        ' Comparisons other than Equals leave compare True, so they keep the item.
                         Select Case whereItem.Comparison
                             Case SubSonic.Comparison.Equals
                                 ' Object.Equals needs matching types. For example, an Integer

@@ -13,14 +13,14 @@ Namespace DAL
 		End Sub
         ''' <summary>
         ''' Same in-place filter as the other collections. Items must pass every where condition,
-        ''' only Equals comparisons can keep an item, and iteration runs backwards so removals do
+        ''' only Equals comparisons can remove an item, and iteration runs backwards so removals do
         ''' not shift unvisited items.
         ''' </summary>
         Public Function Filter() As PenaDisciplinarCollection
             For i As Integer = Me.Count - 1 To 0 Step -1
                 Dim item As PenaDisciplinar = Me(i)
                 For Each whereItem As Where In Me.wheres
-                    Dim compare As Boolean = False
+                    Dim compare As Boolean = True
                     Dim pi = item.GetType().GetProperty(whereItem.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If (pi.CanRead) Then
                         Dim propValue = pi.GetValue(item, Nothing)
