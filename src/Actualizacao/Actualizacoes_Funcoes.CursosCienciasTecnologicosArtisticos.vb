@@ -1,13 +1,13 @@
-' Cursos que ActualizacaoService.FazActualizacoes cria e que nenhuma outra parte da classe define.
-' Seguem os cursos irmãos de Actualizacoes_Funcoes.4.vb a .7.vb.
+' Courses that ActualizacaoService.FazActualizacoes creates and that no other part of the class
+' defines. They follow the sibling course creators in the other Actualizacoes_Funcoes.Cursos*.vb files.
 Imports QuabeTro.SubSonicHelper
 
 Namespace Actualizacao
     Partial Public Class Actualizacoes_Funcoes
 
         ''' <summary>
-        ''' Cria o curso Científico-Humanístico de Ciências e Tecnologias (Cod_Me 19) quando não existe
-        ''' nenhum curso com o mesmo nome, ano inicial, duração, sistema, nível e Cod_Me.
+        ''' Creates the Científico-Humanístico course Ciências e Tecnologias (Cod_Me 19) only when
+        ''' no course exists with the same name, initial year, duration, system, level and Cod_Me.
         ''' </summary>
         Public Shared Sub CriaNovoCursoCientificoHumanisticoCienciasTecnologias()
 
@@ -343,8 +343,8 @@ Namespace Actualizacao
         End Sub
 
         ''' <summary>
-        ''' Cria o curso Científico-Humanístico de Ciências Socioeconómicas (Cod_Me 20) quando não existe
-        ''' nenhum curso com o mesmo nome, ano inicial, duração, sistema, nível e Cod_Me.
+        ''' Creates the Científico-Humanístico course Ciências Socioeconómicas (Cod_Me 20) only when
+        ''' no course exists with the same name, initial year, duration, system, level and Cod_Me.
         ''' </summary>
         Public Shared Sub CriaNovoCursoCientificoHumanisticoCienciasSocioEconomicas()
 
@@ -741,9 +741,10 @@ Namespace Actualizacao
         End Sub
 
         ''' <summary>
-        ''' Cria o curso Tecnológico de Administração (Cod_Me 0) quando não existe
-        ''' nenhum curso com o mesmo nome, ano inicial, duração, sistema, nível e Cod_Me. Só leva as
-        ''' disciplinas comuns aos cursos tecnológicos: as próprias do curso não têm id no código.
+        ''' Creates the Tecnológico course Administração (Cod_Me 0) only when no course exists with
+        ''' the same name, initial year, duration, system, level and Cod_Me. It takes only the
+        ''' subjects common to the Tecnológico courses: the course's own subjects have no id in the
+        ''' code.
         ''' </summary>
         Public Shared Sub CriaNovoCursoTecnologicoAdministracao()
             Dim v_idSistemaEnsinoCurso As Integer
@@ -953,9 +954,9 @@ Namespace Actualizacao
         End Sub
 
         ''' <summary>
-        ''' Cria o curso Tecnológico de Marketing (Cod_Me 0) quando não existe
-        ''' nenhum curso com o mesmo nome, ano inicial, duração, sistema, nível e Cod_Me. Só leva as
-        ''' disciplinas comuns aos cursos tecnológicos: as próprias do curso não têm id no código.
+        ''' Creates the Tecnológico course Marketing (Cod_Me 0) only when no course exists with the
+        ''' same name, initial year, duration, system, level and Cod_Me. It takes only the subjects
+        ''' common to the Tecnológico courses: the course's own subjects have no id in the code.
         ''' </summary>
         Public Shared Sub CriaNovoCursoTecnologicoMarketing()
             Dim v_idSistemaEnsinoCurso As Integer
@@ -1165,9 +1166,10 @@ Namespace Actualizacao
         End Sub
 
         ''' <summary>
-        ''' Cria o curso Tecnológico de Ordenamento do Território e Ambiente (Cod_Me 0) quando não existe
-        ''' nenhum curso com o mesmo nome, ano inicial, duração, sistema, nível e Cod_Me. Só leva as
-        ''' disciplinas comuns aos cursos tecnológicos: as próprias do curso não têm id no código.
+        ''' Creates the Tecnológico course Ordenamento do Território e Ambiente (Cod_Me 0) only when
+        ''' no course exists with the same name, initial year, duration, system, level and Cod_Me.
+        ''' It takes only the subjects common to the Tecnológico courses: the course's own subjects
+        ''' have no id in the code.
         ''' </summary>
         Public Shared Sub CriaNovoCursoTecnologicoOrdenamentoTerritorioAmbiente()
             Dim v_idSistemaEnsinoCurso As Integer
@@ -1377,9 +1379,10 @@ Namespace Actualizacao
         End Sub
 
         ''' <summary>
-        ''' Cria o curso Tecnológico de Acção Social (Cod_Me 0) quando não existe
-        ''' nenhum curso com o mesmo nome, ano inicial, duração, sistema, nível e Cod_Me. Só leva as
-        ''' disciplinas comuns aos cursos tecnológicos: as próprias do curso não têm id no código.
+        ''' Creates the Tecnológico course Acção Social (Cod_Me 0) only when no course exists with
+        ''' the same name, initial year, duration, system, level and Cod_Me. It takes only the
+        ''' subjects common to the Tecnológico courses: the course's own subjects have no id in the
+        ''' code.
         ''' </summary>
         Public Shared Sub CriaNovoCursoTecnologicoAccaoSocial()
             Dim v_idSistemaEnsinoCurso As Integer
@@ -1589,9 +1592,9 @@ Namespace Actualizacao
         End Sub
 
         ''' <summary>
-        ''' Cria o curso Tecnológico de Desporto (Cod_Me 0) quando não existe
-        ''' nenhum curso com o mesmo nome, ano inicial, duração, sistema, nível e Cod_Me. Só leva as
-        ''' disciplinas comuns aos cursos tecnológicos: as próprias do curso não têm id no código.
+        ''' Creates the Tecnológico course Desporto (Cod_Me 0) only when no course exists with the
+        ''' same name, initial year, duration, system, level and Cod_Me. It takes only the subjects
+        ''' common to the Tecnológico courses: the course's own subjects have no id in the code.
         ''' </summary>
         Public Shared Sub CriaNovoCursoTecnologicoDesporto()
             Dim v_idSistemaEnsinoCurso As Integer
@@ -1801,9 +1804,9 @@ Namespace Actualizacao
         End Sub
 
         ''' <summary>
-        ''' Cria o curso Artístico de Comunicação Audiovisual (Cod_Me 0) quando não existe
-        ''' nenhum curso com o mesmo nome, ano inicial, duração, sistema, nível e Cod_Me. Só leva a
-        ''' formação geral: as disciplinas próprias do curso não têm id no código.
+        ''' Creates the Artístico course Comunicação Audiovisual (Cod_Me 0) only when no course
+        ''' exists with the same name, initial year, duration, system, level and Cod_Me. It takes
+        ''' only the general component: the course's own subjects have no id in the code.
         ''' </summary>
         Public Shared Sub CriaNovoCursoArtisticoComunicacaoAudiovisual()
 
@@ -1982,9 +1985,9 @@ Namespace Actualizacao
         End Sub
 
         ''' <summary>
-        ''' Cria o curso Artístico de Design de Produto (Cod_Me 0) quando não existe
-        ''' nenhum curso com o mesmo nome, ano inicial, duração, sistema, nível e Cod_Me. Só leva a
-        ''' formação geral: as disciplinas próprias do curso não têm id no código.
+        ''' Creates the Artístico course Design de Produto (Cod_Me 0) only when no course exists
+        ''' with the same name, initial year, duration, system, level and Cod_Me. It takes only the
+        ''' general component: the course's own subjects have no id in the code.
         ''' </summary>
         Public Shared Sub CriaNovoCursoArtisticoDesignProduto()
 
@@ -2163,9 +2166,9 @@ Namespace Actualizacao
         End Sub
 
         ''' <summary>
-        ''' Cria o curso Artístico de Design de Comunicação (Cod_Me 0) quando não existe
-        ''' nenhum curso com o mesmo nome, ano inicial, duração, sistema, nível e Cod_Me. Só leva a
-        ''' formação geral: as disciplinas próprias do curso não têm id no código.
+        ''' Creates the Artístico course Design de Comunicação (Cod_Me 0) only when no course exists
+        ''' with the same name, initial year, duration, system, level and Cod_Me. It takes only the
+        ''' general component: the course's own subjects have no id in the code.
         ''' </summary>
         Public Shared Sub CriaNovoCursoArtisticoDesignComunicacao()
 
@@ -2344,9 +2347,9 @@ Namespace Actualizacao
         End Sub
 
         ''' <summary>
-        ''' Cria o curso Artístico de Produção Artística (Cod_Me 0) quando não existe
-        ''' nenhum curso com o mesmo nome, ano inicial, duração, sistema, nível e Cod_Me. Só leva a
-        ''' formação geral: as disciplinas próprias do curso não têm id no código.
+        ''' Creates the Artístico course Produção Artística (Cod_Me 0) only when no course exists
+        ''' with the same name, initial year, duration, system, level and Cod_Me. It takes only the
+        ''' general component: the course's own subjects have no id in the code.
         ''' </summary>
         Public Shared Sub CriaNovoCursoArtisticoProducaoArtistica()
 
