@@ -26,7 +26,7 @@ Namespace DAL
                 ' remove an item. The filtering happens in memory on the loaded list, and nothing
                 ' is sent to the database.
                 For Each _where As Where In Me.wheres
-                    Dim isMatch As Boolean = False
+                    Dim shouldRemove As Boolean = False
                     ' The condition's ColumnName is used as the name of a property on the item, so
                     ' it has to match a readable property name on the class, ignoring case.
                     Dim _property = item.[GetType]().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.IgnoreCase)
@@ -34,17 +34,17 @@ Namespace DAL
                         Dim val As Object = _property.GetValue(item, Nothing)
                         Select Case _where.Comparison
                             Case Comparison.Equals
-                                ' isMatch here means the item fails the condition. For example, a
+                                ' The item fails the condition when its value differs. For example, a
                                 ' where Nome = "A" against an item whose Nome is "B" sets it, and
                                 ' that item is then dropped. The comparison uses the value's own
                                 ' Equals, so a boxed Integer property is not equal to a Long
                                 ' parameter of the same number.
                                 If Not Object.Equals(val, _where.ParameterValue) Then
-                                    isMatch = True
+                                    shouldRemove = True
                                 End If
                         End Select
                     End If
-                    If isMatch Then
+                    If shouldRemove Then
                         ' One failed condition is enough to drop the item, so the remaining
                         ' conditions are skipped.
                         Me.Remove(item)
@@ -484,18 +484,18 @@ Namespace DAL
             For i As Integer = Me.Count - 1 To 0 Step -1
                 Dim item As EscolasPrivadoMISI = Me(i)
                 For Each _where As Where In Me.wheres
-                    Dim isMatch As Boolean = False
+                    Dim shouldRemove As Boolean = False
                     Dim _property = item.[GetType]().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If _property.CanRead Then
                         Dim val As Object = _property.GetValue(item, Nothing)
                         Select Case _where.Comparison
                             Case Comparison.Equals
                                 If Not Object.Equals(val, _where.ParameterValue) Then
-                                    isMatch = True
+                                    shouldRemove = True
                                 End If
                         End Select
                     End If
-                    If isMatch Then
+                    If shouldRemove Then
                         Me.Remove(item)
                         Exit For
                     End If
@@ -798,18 +798,18 @@ Namespace DAL
             For i As Integer = Me.Count - 1 To 0 Step -1
                 Dim item As EstatutoAlunoMedidasCorrectiva = Me(i)
                 For Each _where As Where In Me.wheres
-                    Dim isMatch As Boolean = False
+                    Dim shouldRemove As Boolean = False
                     Dim _property = item.[GetType]().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If _property.CanRead Then
                         Dim val As Object = _property.GetValue(item, Nothing)
                         Select Case _where.Comparison
                             Case Comparison.Equals
                                 If Not Object.Equals(val, _where.ParameterValue) Then
-                                    isMatch = True
+                                    shouldRemove = True
                                 End If
                         End Select
                     End If
-                    If isMatch Then
+                    If shouldRemove Then
                         Me.Remove(item)
                         Exit For
                     End If

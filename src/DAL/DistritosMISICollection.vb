@@ -21,7 +21,7 @@ Partial Public Class DistritosMISICollection
         For i As Integer = Me.Count - 1 To 0 Step -1
             Dim item As DistritosMISI = Me(i)
             For Each Where As SubSonic.Where In wheres
-                Dim likes As Boolean = False
+                Dim shouldRemove As Boolean = False
                 Dim itemValue As Object
                 Dim prop As PropertyInfo = item.[GetType]().GetProperty(Where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
@@ -31,12 +31,12 @@ Partial Public Class DistritosMISICollection
                             ' Boxed Equals also compares types, so an Integer 5 never matches a
                             ' Long 5.
                             If Not Object.Equals(itemValue, Where.ParameterValue) Then
-                                likes = True
+                                shouldRemove = True
                             End If
                     End Select
                 End If
 
-                If likes Then
+                If shouldRemove Then
                     Me.Remove(item)
                     Exit For
                 End If

@@ -26,10 +26,10 @@ Namespace DAL
                     Dim removeItem As Boolean = False
                     ' The clause's column name is looked up as a property name on the record, so
                     ' it must match a property such as Pk_Dre or Descricao.
-                    Dim test As System.Reflection.PropertyInfo = item.GetType().GetProperty(clause.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
+                    Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(clause.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
 
-                    If test.CanRead Then
-                        Dim val As Object = test.GetValue(item, Nothing)
+                    If prop.CanRead Then
+                        Dim val As Object = prop.GetValue(item, Nothing)
 
                         Select Case clause.Comparison
                             Case Comparison.Equals

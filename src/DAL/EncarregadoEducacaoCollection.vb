@@ -23,10 +23,10 @@ Namespace DAL
                 For Each clause As Where In wheres
                     Dim removeItem As Boolean = False
                     ' Clause column names are matched against property names.
-                    Dim test As System.Reflection.PropertyInfo = item.GetType().GetProperty(clause.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
+                    Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(clause.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
-                    If test.CanRead Then
-                        Dim val As Object = test.GetValue(item, Nothing)
+                    If prop.CanRead Then
+                        Dim val As Object = prop.GetValue(item, Nothing)
 
                         Select Case clause.Comparison
                             Case Comparison.Equals

@@ -23,7 +23,7 @@ Public Class EpocaRecuperacaoCollection
             ' Conditions act together: an item is removed as soon as any one Equals condition
             ' fails.
             For Each test As SubSonic.Where In wheres
-                Dim found As Boolean = False
+                Dim shouldRemove As Boolean = False
 
 
                 ' The condition's column name is looked up as a property name on the item.
@@ -35,12 +35,12 @@ Public Class EpocaRecuperacaoCollection
                     Select Case test.Comparison
                         Case SubSonic.Comparison.Equals
                             If Not Object.Equals(val, test.ParameterValue) Then
-                                found = True
+                                shouldRemove = True
                             End If
 
                     End Select
                 End If
-                If found Then
+                If shouldRemove Then
                     Me.Remove(item)
                     Exit For
                 End If

@@ -24,21 +24,20 @@ Public Class EquipaPedagogicaSinteseCollection
 
             For Each whereClause As Where In wheres
 
-                Dim match As Boolean = False
+                Dim shouldRemove As Boolean = False
                 ' The column name of each where clause is looked up as a property name on the
                 ' item.
                 Dim prop As PropertyInfo = item.[GetType]().GetProperty(whereClause.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If prop.CanRead Then
                     Dim val As Object = prop.GetValue(item, Nothing)
-                    ' Only Equals conditions are evaluated. Any other comparison leaves match
+                    ' Only Equals conditions are evaluated. Any other comparison leaves shouldRemove
                     ' False, so it never removes an item.
                     Select Case whereClause.Comparison
 
                         Case Comparison.Equals
-                            ' match means the condition failed. The item is removed when its value
-                            ' differs from the parameter value.
+                            ' The item is removed when its value differs from the parameter value.
                             If Not Object.Equals(val, whereClause.ParameterValue) Then
-                                match = True
+                                shouldRemove = True
                             End If
 
 
@@ -46,7 +45,7 @@ Public Class EquipaPedagogicaSinteseCollection
 
                 End If
 
-                If match Then
+                If shouldRemove Then
                     Me.Remove(item)
                     ' One failed condition is enough to remove the item, so the remaining clauses
                     ' are skipped.

@@ -33,27 +33,27 @@ Public Class EquipaPedagogicaSintesesAvaliacaoCollection
         For i As Integer = Me.Count To 1 Step -1
             Dim item As EquipaPedagogicaSintesesAvaliacao = Me(i - 1)
             For Each filterWhere As Where In wheres
-                Dim isMatch As Boolean = False
+                Dim shouldRemove As Boolean = False
                 ' ColumnName is looked up as a property name of the item. It must name a readable
                 ' public property, spelled as that property or as the database column, case aside.
-                Dim compareTo As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(filterWhere.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
-                If compareTo.CanRead Then
-                    Dim val As Object = compareTo.GetValue(item, Nothing)
+                Dim prop As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(filterWhere.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
+                If prop.CanRead Then
+                    Dim val As Object = prop.GetValue(item, Nothing)
                     
                     Select Case filterWhere.Comparison
                         Case Comparison.Equals
-                            ' isMatch is True when the item does not equal the condition value,
+                            ' shouldRemove is True when the item does not equal the condition value,
                             ' and such items are removed. The values are compared as boxed
                             ' objects, so Equals also checks the type: an Integer 5 does not equal
                             ' a Long 5.
                             If Not Object.Equals(val, filterWhere.ParameterValue) Then
-                                isMatch = True
+                                shouldRemove = True
                             End If
                             Exit Select
                     End Select
                 End If
                 
-                If isMatch Then
+                If shouldRemove Then
                     ' One failing condition is enough. Exit For stops checking the remaining
                     ' conditions for the item just removed.
                     Me.Remove(item)

@@ -32,23 +32,23 @@ Public Class EscolaCollection
             Dim targetItem As Escola = Me(i)
 
             For Each w As Where In wheres
-                Dim pass As Boolean = False
+                Dim shouldRemove As Boolean = False
                 Dim propInfo As Reflection.PropertyInfo
                 propInfo = targetItem.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
                 If propInfo.CanRead Then
                     Dim colValue As Object = propInfo.GetValue(targetItem, Nothing)
-                    ' Only Comparison.Equals is evaluated. Any other comparison leaves pass False,
+                    ' Only Comparison.Equals is evaluated. Any other comparison leaves shouldRemove False,
                     ' so it never removes an item.
                     Select Case w.Comparison
                         Case Comparison.Equals
                             If Not Object.Equals(colValue, w.ParameterValue) Then
-                                pass = True
+                                shouldRemove = True
                             End If
                     End Select
                 End If
 
-                If pass Then
+                If shouldRemove Then
                     Me.Remove(targetItem)
                     ' The item is already gone, so the remaining conditions are skipped.
                     Exit For

@@ -20,7 +20,7 @@ Namespace DAL
 			For i As Integer = Me.Count - 1 To 0 Step -1
 				Dim item As FormacaoAcademicaMISI = Me(i)
 				For Each w As Where In wheres
-					Dim bMatch As Boolean = False
+					Dim shouldRemove As Boolean = False
 					' The where's column name is looked up as a property name, ignoring case, so it
 					' must match a property name such as CodFormacao apart from case.
 					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
@@ -31,11 +31,11 @@ Namespace DAL
 						Select Case w.Comparison
 							Case Comparison.Equals
 								If Not Object.Equals(val, w.ParameterValue) Then
-									bMatch = True
+									shouldRemove = True
 								End If
 						End Select
 					End If
-					If bMatch Then
+					If shouldRemove Then
 						Me.Remove(item)
 						' The item is already removed, so its remaining wheres are not checked.
 						Exit For

@@ -18,18 +18,18 @@ Namespace DAL
 			For i As Integer = Me.Count - 1 To 0 Step -1
 				Dim item As GamaIP = Me(i)
 				For Each w As Where In wheres
-					Dim bMatch As Boolean = False
+					Dim shouldRemove As Boolean = False
 					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If prop.CanRead Then
 						Dim val = prop.GetValue(item, Nothing)
 						Select Case w.Comparison
 							Case Comparison.Equals
 								If Not Object.Equals(val, w.ParameterValue) Then
-									bMatch = True
+									shouldRemove = True
 								End If
 						End Select
 					End If
-					If bMatch Then
+					If shouldRemove Then
 						Me.Remove(item)
 						Exit For
 					End If

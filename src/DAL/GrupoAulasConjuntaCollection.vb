@@ -14,7 +14,7 @@ Public Class GrupoAulasConjuntaCollection
         For i As Integer = Me.Count - 1 To 0 Step -1
             Dim item As GrupoAulasConjunta = Me(i)
             For Each where As Where In wheres
-                Dim isMatch As Boolean = False
+                Dim shouldRemove As Boolean = False
 
                 Dim pi As Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
@@ -28,13 +28,13 @@ Public Class GrupoAulasConjuntaCollection
                             ' equal on every Equals condition remain, and other comparison kinds
                             ' are ignored.
                             If Not System.Object.Equals(value, where.ParameterValue) Then
-                                isMatch = True
+                                shouldRemove = True
                             End If
 
                         Case Else
                     End Select
                 End If
-                If isMatch Then
+                If shouldRemove Then
                     Me.Remove(item)
                     ' The item is already removed, so the remaining conditions are skipped.
                     Exit For

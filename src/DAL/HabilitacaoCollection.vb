@@ -18,7 +18,7 @@ Public Class HabilitacaoCollection
             obj = Me(i)
 
             For Each wc In wheres
-                Dim found = False
+                Dim shouldRemove = False
 
                 Dim propinfo = obj.[GetType]().GetProperty(wc.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If propinfo.CanRead Then
@@ -29,12 +29,12 @@ Public Class HabilitacaoCollection
                             ' A non-equal value marks the record for removal; other comparison
                             ' kinds are ignored.
                             If Not Object.Equals(value, wc.ParameterValue) Then
-                                found = True
+                                shouldRemove = True
                             End If
 
                     End Select
                 End If
-                If found Then
+                If shouldRemove Then
                     Me.Remove(obj)
                     ' The record is already removed, so its remaining conditions are skipped.
                     Exit For

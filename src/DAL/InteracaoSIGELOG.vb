@@ -22,7 +22,7 @@ Public Class InteracaoSIGELOGCollection
 
             Dim row As InteracaoSIGELOG = Me(i)
             For Each _where As SubSonic.Where In wheres
-                Dim found as Boolean = False
+                Dim shouldRemove as Boolean = False
 
                 ' Use reflection to get the property on the object
                 Dim pi As System.Reflection.PropertyInfo = row.GetType().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
@@ -35,14 +35,14 @@ Public Class InteracaoSIGELOGCollection
                             ' compared with a Long of the same number counts as a mismatch, and
                             ' the row is dropped.
                             If Not Object.Equals(val, _where.ParameterValue) Then
-                                found = true
+                                shouldRemove = true
                             End If
                     End Select
                 End If
 
                 ' One failed condition is enough to drop the row. Once it is removed, the
                 ' remaining conditions are skipped.
-                If found then
+                If shouldRemove then
                     Me.Remove(row)
                     exit for
                 End If

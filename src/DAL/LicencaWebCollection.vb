@@ -18,7 +18,7 @@ Public Class LicencaWebCollection
 
             Dim row As LicencaWeb = Me(i)
             For Each _where As SubSonic.Where In wheres
-                Dim found as Boolean = False
+                Dim shouldRemove as Boolean = False
 
                 ' Use reflection to get the property on the object
                 Dim pi As System.Reflection.PropertyInfo = row.GetType().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
@@ -28,12 +28,12 @@ Public Class LicencaWebCollection
 
                         Case SubSonic.Comparison.Equals
                             If Not System.Object.Equals(val, _where.ParameterValue) Then
-                                found = true
+                                shouldRemove = true
                             End If
                     End Select
                 End If
 
-                If found then
+                If shouldRemove then
                     Me.Remove(row)
                     exit for
                 End If

@@ -24,7 +24,7 @@ Namespace DAL
 			For i As Integer = Me.Count - 1 To 0 Step -1
 				Dim item As LinhaMatriculaModulo = Me(i)
 				For Each where As Where In wheres
-					Dim bit As Boolean = False
+					Dim shouldRemove As Boolean = False
 					Dim propInfo as System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If propInfo.CanRead Then
 					Dim val As Object = propInfo.GetValue(item, Nothing)
@@ -33,13 +33,13 @@ Namespace DAL
 					Select Case where.Comparison
 						case Comparison.Equals
 							If Not Object.Equals(val, where.ParameterValue) Then
-								bit = True
+								shouldRemove = True
 								Exit select
 							End If
 					End Select
 					' The first failed condition removes the item, and no further conditions are
 					' checked for it.
-					If bit Then
+					If shouldRemove Then
 						Me.Remove(item)
 						Exit For
 					End If

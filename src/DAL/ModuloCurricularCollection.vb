@@ -24,7 +24,7 @@ Namespace DAL
             For i As Integer = Me.Count - 1 To 0 Step -1
                 Dim item As ModuloCurricular = Me(i)
                 For Each where As SubSonic.Where In Me.wheres
-                    Dim _iscurrent As Boolean = False
+                    Dim shouldRemove As Boolean = False
                     Dim compare As Object
                     Dim columnValue As Object
 
@@ -43,11 +43,11 @@ Namespace DAL
                             ' Equals on boxed values also compares type, so Integer 5 and Long 5
                             ' differ.
                             If (Object.Equals(columnValue, compare) = False) Then
-                                _iscurrent = True
+                                shouldRemove = True
                             End If
                     End Select
 
-                    If _iscurrent Then
+                    If shouldRemove Then
                         Me.Remove(item)
                         Exit For
                     End If

@@ -28,7 +28,7 @@ Public Class ProfessorCargaHorariumCollection
         For i As Integer = Me.Count - 1 To 0 Step -1
             Dim item As ProfessorCargaHorarium = Me(i)
             For Each wh As Where In wheres
-                Dim compare As Boolean = False
+                Dim shouldRemove As Boolean = False
                 ' Where.ColumnName must match a public property name of ProfessorCargaHorarium.
                 ' GetProperty ignores case here and returns Nothing when no property matches.
                 Dim pi As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(wh.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
@@ -39,11 +39,11 @@ Public Class ProfessorCargaHorariumCollection
                     Select Case wh.Comparison
                         Case Comparison.Equals
                             If Not Object.Equals(val, wh.ParameterValue) Then
-                                compare = True
+                                shouldRemove = True
                             End If
                     End Select
                 End If
-                If compare Then
+                If shouldRemove Then
                     ' One failing condition is enough. The item is removed and its remaining
                     ' conditions are skipped.
                     Me.Remove(item)

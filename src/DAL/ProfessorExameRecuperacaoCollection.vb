@@ -17,28 +17,28 @@ Namespace DAL
 		End Sub
 
 		Public Function Filter() As ProfessorExameRecuperacaoCollection
-			Dim tmp As ProfessorExameRecuperacao
+			Dim item As ProfessorExameRecuperacao
 			' Walks backward, so removing Me(i) leaves the lower indices that are still to be
 			' visited unchanged.
 			For i As Integer = Me.Count - 1 To 0 Step -1
-				tmp = Me(i)
+				item = Me(i)
 				For Each where As SubSonic.Where In Me.wheres
-					Dim isMatch As Boolean = False
-					Dim item As System.Reflection.PropertyInfo = tmp.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
-					If item.CanRead Then
-						Dim val As Object = item.GetValue(tmp, Nothing)
+					Dim shouldRemove As Boolean = False
+					Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
+					If prop.CanRead Then
+						Dim val As Object = prop.GetValue(item, Nothing)
 						Select Case where.Comparison
 							Case SubSonic.Comparison.Equals
 								' Only Equals conditions are applied; a value that differs from
 								' ParameterValue marks the row for removal, so every kept row
 								' matches each condition.
 								If Not Object.Equals(val, where.ParameterValue) Then
-									isMatch = True
+									shouldRemove = True
 								End If
 						End Select
 					End If
-					If isMatch Then
-						Me.Remove(tmp)
+					If shouldRemove Then
+						Me.Remove(item)
 						Exit For
 					End If
 				Next

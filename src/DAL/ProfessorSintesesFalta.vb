@@ -28,7 +28,7 @@ Public Class ProfessorSintesesFaltaCollection
             ' any other Comparison never removes anything, and an empty wheres returns the list
             ' unchanged.
             For Each test As SubSonic.Where In wheres
-                Dim found As Boolean = False
+                Dim shouldRemove As Boolean = False
 
                 ' The criterion's ColumnName is used as a .NET property name of the item, so it
                 ' has to match a property name of this class.
@@ -41,11 +41,11 @@ Public Class ProfessorSintesesFaltaCollection
                             ' property holding 5 is not equal to a Long 5, so the criterion value
                             ' must have the property's exact type.
                             If Not Object.Equals(propVal, test.ParameterValue) Then
-                                found = True
+                                shouldRemove = True
                             End If
                     End Select
                 End If
-                If found Then
+                If shouldRemove Then
                     ' Removes the first list element equal to item. Once an item is removed, Exit
                     ' For skips the remaining criteria for it.
                     Me.Remove(item)

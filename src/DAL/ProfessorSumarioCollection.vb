@@ -26,7 +26,7 @@ Public Class ProfessorSumarioCollection
             ' An item is kept only if it passes every Equals criterion. Other comparisons never
             ' remove anything, and an empty wheres leaves the list unchanged.
             For Each test As SubSonic.Where In wheres
-                Dim found As Boolean = False
+                Dim shouldRemove As Boolean = False
 
                 Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If pi.CanRead Then
@@ -36,11 +36,11 @@ Public Class ProfessorSumarioCollection
                             ' Object.Equals is type-sensitive, so the criterion value must have
                             ' the property's exact type.
                             If Not Object.Equals(propVal, test.ParameterValue) Then
-                                found = True
+                                shouldRemove = True
                             End If
                     End Select
                 End If
-                If found Then
+                If shouldRemove Then
                     Me.Remove(item)
                     Exit For
                 End If

@@ -18,7 +18,7 @@ Public Class ProfessorSumarioLogCollection
             Dim remove As Boolean = False
 
             For Each col As SubSonic.Where In wheres
-                Dim compare As Boolean = False
+                Dim shouldRemove As Boolean = False
                 Dim val As Object
                 Dim propInfo As System.Reflection.PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If propInfo.CanRead Then
@@ -28,10 +28,10 @@ Public Class ProfessorSumarioLogCollection
                     Select Case col.Comparison
                         Case Comparison.Equals
 
-                            compare = Not Object.Equals(val, col.ParameterValue)
+                            shouldRemove = Not Object.Equals(val, col.ParameterValue)
                     End Select
                 End If
-                If compare = True Then
+                If shouldRemove = True Then
                     remove = True
                     ' One failed condition drops the entry, so every condition must hold to keep
                     ' it.

@@ -20,7 +20,7 @@ Namespace DAL
             For i As Integer = Me.Count - 1 To 0 Step -1
                 Dim item As SumarioDTurmaDCurso = Me(i)
                 For Each col As SubSonic.Where In Me.wheres
-                    Dim PaFilterOk As Boolean = False
+                    Dim shouldRemove As Boolean = False
                     ' ColumnName must match a property name on the item, case aside.
                     Dim CampoInspecionado As PropertyInfo = item.GetType().GetProperty(col.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If CampoInspecionado.CanRead Then
@@ -31,14 +31,14 @@ Namespace DAL
                                 ' Boxed Equals is type-sensitive: an Integer 5 against a Long 5
                                 ' counts as a mismatch and removes the item.
                                 If Not Object.Equals(ValorInspecionado, col.ParameterValue) Then
-                                    PaFilterOk = True
+                                    shouldRemove = True
                                 End If
 
 
                         End Select
                     End If
 
-                    If PaFilterOk Then
+                    If shouldRemove Then
                         Me.Remove(item)
                         ' Stops at the first mismatch so the item is removed only once.
                         Exit For

@@ -33,20 +33,20 @@ Namespace DAL
                 Dim item As TempoTipoFaltum = Me(i)
                 ' An item stays only if it passes every condition. The first condition it fails
                 ' removes it.
-                For Each colValue As SubSonic.Where In Me.wheres
+                For Each condition As SubSonic.Where In Me.wheres
                     Dim removeItem As Boolean = False
                     ' The condition's column name is looked up as a property name on
                     ' TempoTipoFaltum.
-                    Dim property1 As Reflection.PropertyInfo = GetType(TempoTipoFaltum).GetProperty(colValue.ColumnName, Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+                    Dim property1 As Reflection.PropertyInfo = GetType(TempoTipoFaltum).GetProperty(condition.ColumnName, Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
                     If property1.CanRead Then
                         Dim val As Object = property1.GetValue(item, Nothing)
                         ' Only Equals comparisons can remove an item. Any other comparison leaves
                         ' the item in place.
-                        Select Case colValue.Comparison
+                        Select Case condition.Comparison
                             Case SubSonic.Comparison.Equals
                                 ' Object.Equals on boxed values also compares types. An Integer
                                 ' property does not equal a Long parameter, even when both hold 5.
-                                If Not Object.Equals(val, colValue.ParameterValue) Then
+                                If Not Object.Equals(val, condition.ParameterValue) Then
                                     removeItem = True
                                 End If
                         End Select

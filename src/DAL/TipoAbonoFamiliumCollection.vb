@@ -28,14 +28,14 @@ Namespace DAL
             ' Walking backwards keeps the remaining indexes valid while items are removed.
             For i As Integer = Me.Count - 1 To 0 Step -1
                 Dim item As TipoAbonoFamilium = Me(i)
-                For Each colValue As SubSonic.Where In Me.wheres
+                For Each condition As SubSonic.Where In Me.wheres
                     Dim removeItem As Boolean = False
-                    Dim property1 As Reflection.PropertyInfo = GetType(TipoAbonoFamilium).GetProperty(colValue.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
+                    Dim property1 As Reflection.PropertyInfo = GetType(TipoAbonoFamilium).GetProperty(condition.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If property1.CanRead Then
                         Dim val As Object = property1.GetValue(item, Nothing)
-                        Select Case colValue.Comparison
+                        Select Case condition.Comparison
                             Case SubSonic.Comparison.Equals
-                                If Not Object.Equals(val, colValue.ParameterValue) Then
+                                If Not Object.Equals(val, condition.ParameterValue) Then
                                     removeItem = True
                                 End If
                         End Select

@@ -26,9 +26,7 @@ Namespace DAL
             For i as Integer = Me.Count - 1 To 0 Step - 1
                 Dim item As UtilizadorEmPerfil = Me(i)
                 For Each where As SubSonic.Where In wheres
-                    ' match is set when the item's value differs from the condition's value, which
-                    ' marks the item for removal.
-                    Dim match As Boolean = False
+                    Dim shouldRemove As Boolean = False
                     ' where.ColumnName is looked up as a property name on the item.
                     Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
                     If pi.CanRead Then
@@ -36,11 +34,11 @@ Namespace DAL
                         Select Case where.Comparison
                             Case  Comparison.Equals
                             If Not Object.Equals(val, where.ParameterValue) Then
-                                match=True
+                                shouldRemove=True
                             End If
                         End Select
                     End If
-                    If match Then
+                    If shouldRemove Then
                         Me.Remove(item)
                         ' The item is already removed, so the remaining conditions are skipped.
                         Exit For

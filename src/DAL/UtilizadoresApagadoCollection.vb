@@ -23,18 +23,18 @@ Namespace DAL
             For i as Integer = Me.Count - 1 To 0 Step - 1
                 Dim item As UtilizadoresApagado = Me(i)
                 For Each where As SubSonic.Where In wheres
-                    Dim match As Boolean = False
+                    Dim shouldRemove As Boolean = False
                     Dim pi As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If pi.CanRead Then
                         Dim val As Object = pi.GetValue(item, Nothing)
                         Select Case where.Comparison
                             Case  Comparison.Equals
                             If Not Object.Equals(val, where.ParameterValue) Then
-                                match=True
+                                shouldRemove=True
                             End If
                         End Select
                     End If
-                    If match Then
+                    If shouldRemove Then
                         Me.Remove(item)
                         Exit For
                     End If

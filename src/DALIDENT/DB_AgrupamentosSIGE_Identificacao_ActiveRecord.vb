@@ -304,15 +304,15 @@ Namespace DALIDENT
 		Public Function Filter() As EscolasAgrupamentoCollection
 			' Walks backwards so that Remove does not shift the items not yet visited.
 			For i As Integer = Me.Count - 1 To 0 Step -1
-				Dim cx As EscolasAgrupamento = Me(i)
+				Dim item As EscolasAgrupamento = Me(i)
 				Dim bRemove As Boolean
 				For Each wh As Where In wheres
 					bRemove = False
 					'loop through the items and remove the ones that don't match
 					'get the property value from the entity
-					Dim pi As PropertyInfo = cx.GetType().GetProperty(wh.ColumnName, BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
+					Dim pi As PropertyInfo = item.GetType().GetProperty(wh.ColumnName, BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
 					If pi.CanRead Then
-						Dim val As Object = pi.GetValue(cx, Nothing)
+						Dim val As Object = pi.GetValue(item, Nothing)
 						' perform our comparison
 						Select Case wh.Comparison
 							Case Comparison.Equals
@@ -326,7 +326,7 @@ Namespace DALIDENT
 					' remaining wheres because it is already gone. A record therefore stays only
 					' if every where matches.
 					If bRemove Then
-						Remove(cx)
+						Remove(item)
 						Exit For
 					End If
 				Next

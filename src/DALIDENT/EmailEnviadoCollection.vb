@@ -16,22 +16,19 @@ Namespace DALIDENT
 			For i As Integer = Me.Count - 1 To 0 Step -1
 				Dim item = Me(i)
 				For Each w As Where In wheres
-					Dim isMatch = False
+					Dim shouldRemove = False
 					Dim pi = item.GetType().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 					If pi.CanRead Then
 						Dim propVal = pi.GetValue(item, Nothing)
-						Dim val = w.ParameterValue
 						Select Case w.Comparison
 							Case Comparison.Equals
-								If Not Object.Equals(propVal, val) Then
-									' True here means the values differ, so the record gets
-									' removed.
-									isMatch = True
+								If Not Object.Equals(propVal, w.ParameterValue) Then
+									shouldRemove = True
 									Exit Select
 								End If
 						End Select
 					End If
-					If isMatch Then
+					If shouldRemove Then
 						Me.Remove(item)
 						' One failed condition suffices; stop so the item isn't removed twice.
 						Exit For

@@ -25,7 +25,7 @@ Public Class NotificacaoApagadaProfessorLogCollection
         For i As Integer = Me.Count - 1 To 0 Step -1
             Dim item As NotificacaoApagadaProfessorLog = Me(i)
             For Each where As SubSonic.Where In Me.wheres
-                Dim isMatch As Boolean = False
+                Dim shouldRemove As Boolean = False
 
                 Dim pi As Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If pi.CanRead Then
@@ -34,12 +34,12 @@ Public Class NotificacaoApagadaProfessorLogCollection
                     Select Case where.Comparison
                         Case SubSonic.Comparison.Equals
                             If Not Object.Equals(propertyValue, where.ParameterValue) Then
-                                isMatch = True
+                                shouldRemove = True
                             End If
                     End Select
                 End If
 
-                If isMatch Then
+                If shouldRemove Then
                     Me.Remove(item)
                     Exit For
                 End If

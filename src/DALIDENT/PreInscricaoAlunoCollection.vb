@@ -17,7 +17,7 @@ Public Function Filter() As PreInscricaoAlunoCollection
         Dim item As PreInscricaoAluno = Me(i)
         
         For Each wt As Where In Me.wheres
-            Dim found As Boolean = False
+            Dim shouldRemove As Boolean = False
             Dim p As Reflection.PropertyInfo = item.GetType().GetProperty(wt.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 
             If p.CanRead Then
@@ -26,13 +26,13 @@ Public Function Filter() As PreInscricaoAlunoCollection
                 Select Case wt.Comparison
                 
                 Case SubSonic.Comparison.Equals
-                    ' found marks a mismatch; comparisons other than Equals never remove an item.
-                    If Not Object.Equals(propVal, wt.ParameterValue) Then found = True
+                    ' Comparisons other than Equals never remove an item.
+                    If Not Object.Equals(propVal, wt.ParameterValue) Then shouldRemove = True
                     
                 End Select
             End If
 
-            If (found) Then
+            If (shouldRemove) Then
                 Me.Remove(item)
                 Exit For
             End If

@@ -25,20 +25,20 @@ Public Class DocumentosSumariosRecorrenteCollection
         For i As Integer = Me.Count - 1 To 0 Step -1
             Dim item As DocumentosSumariosRecorrente = Me(i)
 			Dim remove As Boolean = False
-			For Each test As Where In wheres
+			For Each where As Where In wheres
 				remove = False
-				Dim compareTo As System.Reflection.PropertyInfo = item.GetType().GetProperty(test.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
+				Dim prop As System.Reflection.PropertyInfo = item.GetType().GetProperty(where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
 				
-				If compareTo.CanRead Then
+				If prop.CanRead Then
 					' Only Comparison.Equals is evaluated. Any other comparison leaves remove
 					' False, so that condition never removes an item.
-					Select Case test.Comparison
+					Select Case where.Comparison
 						Case Comparison.Equals
-							Dim val As Object = compareTo.GetValue(item, Nothing)
+							Dim val As Object = prop.GetValue(item, Nothing)
 							' Compares the property value with the parameter using Object.Equals,
 							' so both value and type must match. For example, an Integer 5 does
 							' not equal a Long 5.
-							If Not System.Object.Equals(val, test.ParameterValue) Then
+							If Not System.Object.Equals(val, where.ParameterValue) Then
 								remove = True
 							End If
 							Exit Select
