@@ -257,10 +257,10 @@ Namespace DAL
 			Set(ByVal value As Boolean)
 				' False writes NULL. True writes 0 only if the column is NULL, and otherwise the
 				' value is kept.
-				Dim hasValue As Nullable(Of Integer) = Me.GetColumnValue(Of Nullable(Of Integer))(Columns.Ordem)
+				Dim current As Nullable(Of Integer) = Me.GetColumnValue(Of Nullable(Of Integer))(Columns.Ordem)
 				If Not value Then
 					SetColumnValue(Columns.Ordem, Nothing)
-				ElseIf value And Not hasValue.HasValue Then
+				ElseIf value And Not current.HasValue Then
 					SetColumnValue(Columns.Ordem, CType(0, Integer))
 				End If
 			End Set
@@ -298,10 +298,10 @@ Namespace DAL
 				Return Not Me.GetColumnValue(Of Nullable(Of Integer))(Columns.Id_Dapp) Is Nothing
 			End Get
 			Set(ByVal value As Boolean)
-				Dim hasValue As Nullable(Of Integer) = Me.GetColumnValue(Of Nullable(Of Integer))(Columns.Id_Dapp)
+				Dim current As Nullable(Of Integer) = Me.GetColumnValue(Of Nullable(Of Integer))(Columns.Id_Dapp)
 				If Not value Then
 					SetColumnValue(Columns.Id_Dapp, Nothing)
-				ElseIf value And Not hasValue.HasValue Then
+				ElseIf value And Not current.HasValue Then
 					SetColumnValue(Columns.Id_Dapp, CType(0, Integer))
 				End If
 			End Set

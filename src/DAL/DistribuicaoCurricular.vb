@@ -294,11 +294,11 @@ Public Partial Class DistribuicaoCurricular
         Get
             ' A NULL Ordem reads as 0, the same as a stored 0; check OrdemHasValue to tell them
             ' apart.
-            Dim name as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.Ordem)
-            If Not name.HasValue then
+            Dim current as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.Ordem)
+            If Not current.HasValue then
                 Return 0
             Else
-                Return name.Value
+                Return current.Value
             End If
         End Get
         Set(Value as Int32)
@@ -316,12 +316,12 @@ Public Partial Class DistribuicaoCurricular
             end if
         End Get
         Set(Value as Boolean)
-            Dim name as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.Ordem)
+            Dim current as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.Ordem)
             ' False clears the column to NULL. True writes 0 only when the column is currently
             ' NULL, so an existing value is kept; for example, Ordem 3 stays 3.
             if Not Value then
                 SetColumnValue(Columns.Ordem, nothing)
-            Elseif Value and Not name.HasValue then
+            Elseif Value and Not current.HasValue then
                 SetColumnValue(Columns.Ordem, 0)
             End If
         End Set
@@ -332,11 +332,11 @@ Public Partial Class DistribuicaoCurricular
     Public Property CargaHorariaMaxima as Int32
         Get
             ' NULL reads as 0 here too; CargaHorariaMaximaHasValue distinguishes the two.
-            Dim name as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.CargaHorariaMaxima)
-            If Not name.HasValue then
+            Dim current as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.CargaHorariaMaxima)
+            If Not current.HasValue then
                 Return 0
             Else
-                Return name.Value
+                Return current.Value
             End If
         End Get
         Set(Value as Int32)
@@ -354,10 +354,10 @@ Public Partial Class DistribuicaoCurricular
             end if
         End Get
         Set(Value as Boolean)
-            Dim name as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.CargaHorariaMaxima)
+            Dim current as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.CargaHorariaMaxima)
             if Not Value then
                 SetColumnValue(Columns.CargaHorariaMaxima, nothing)
-            Elseif Value and Not name.HasValue then
+            Elseif Value and Not current.HasValue then
                 SetColumnValue(Columns.CargaHorariaMaxima, 0)
             End If
         End Set
@@ -369,11 +369,11 @@ Public Partial Class DistribuicaoCurricular
         Get
             ' NULL reads as 0, which is not a usable school key; check Fk_EscolaHasValue before
             ' relying on it.
-            Dim name as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.Fk_Escola)
-            If Not name.HasValue then
+            Dim current as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.Fk_Escola)
+            If Not current.HasValue then
                 Return 0
             Else
-                Return name.Value
+                Return current.Value
             End If
         End Get
         Set(Value as Int32)
@@ -391,10 +391,10 @@ Public Partial Class DistribuicaoCurricular
             end if
         End Get
         Set(Value as Boolean)
-            Dim name as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.Fk_Escola)
+            Dim current as System.Nullable(Of Int32) = GetColumnValue(of System.Nullable(Of Int32))(Columns.Fk_Escola)
             if Not Value then
                 SetColumnValue(Columns.Fk_Escola, nothing)
-            Elseif Value and Not name.HasValue then
+            Elseif Value and Not current.HasValue then
                 SetColumnValue(Columns.Fk_Escola, 0)
             End If
         End Set
@@ -404,13 +404,13 @@ Public Partial Class DistribuicaoCurricular
     <XmlAttribute("CreatedOn")> _
     Public Property CreatedOn as DateTime
         Get
-            Dim name as System.Nullable(Of DateTime) = GetColumnValue(of System.Nullable(Of DateTime))(Columns.CreatedOn)
-            If Not name.HasValue then
+            Dim current as System.Nullable(Of DateTime) = GetColumnValue(of System.Nullable(Of DateTime))(Columns.CreatedOn)
+            If Not current.HasValue then
                 ' A NULL date reads as 1 January 1900 instead of failing; CreatedOnHasValue tells
                 ' whether a date is really stored.
                 Return new datetime(1900,1,1)
             Else
-                Return name.Value
+                Return current.Value
             End If
         End Get
         Set(Value as DateTime)
@@ -428,10 +428,10 @@ Public Partial Class DistribuicaoCurricular
             end if
         End Get
         Set(Value as Boolean)
-            Dim name as System.Nullable(Of DateTime) = GetColumnValue(of System.Nullable(Of DateTime))(Columns.CreatedOn)
+            Dim current as System.Nullable(Of DateTime) = GetColumnValue(of System.Nullable(Of DateTime))(Columns.CreatedOn)
             if Not Value then
                 SetColumnValue(Columns.CreatedOn, nothing)
-            Elseif Value and Not name.HasValue then
+            Elseif Value and Not current.HasValue then
                 ' Setting HasValue to True on a NULL date stores 1900-01-01, the same value the
                 ' getter reports for NULL, so the two read alike.
                 SetColumnValue(Columns.CreatedOn, new datetime(1900,1,1))
@@ -454,13 +454,13 @@ Public Partial Class DistribuicaoCurricular
     <XmlAttribute("ModifiedOn")> _
     Public Property ModifiedOn as DateTime
         Get
-            Dim name as System.Nullable(Of DateTime) = GetColumnValue(of System.Nullable(Of DateTime))(Columns.ModifiedOn)
+            Dim current as System.Nullable(Of DateTime) = GetColumnValue(of System.Nullable(Of DateTime))(Columns.ModifiedOn)
             ' A NULL date reads as 1 January 1900; ModifiedOnHasValue tells whether a date is
             ' really stored.
-            If Not name.HasValue then
+            If Not current.HasValue then
                 Return new datetime(1900,1,1)
             Else
-                Return name.Value
+                Return current.Value
             End If
         End Get
         Set(Value as DateTime)
@@ -478,10 +478,10 @@ Public Partial Class DistribuicaoCurricular
             end if
         End Get
         Set(Value as Boolean)
-            Dim name as System.Nullable(Of DateTime) = GetColumnValue(of System.Nullable(Of DateTime))(Columns.ModifiedOn)
+            Dim current as System.Nullable(Of DateTime) = GetColumnValue(of System.Nullable(Of DateTime))(Columns.ModifiedOn)
             if Not Value then
                 SetColumnValue(Columns.ModifiedOn, nothing)
-            Elseif Value and Not name.HasValue then
+            Elseif Value and Not current.HasValue then
                 SetColumnValue(Columns.ModifiedOn, new datetime(1900,1,1))
             End If
         End Set

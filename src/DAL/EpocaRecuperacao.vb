@@ -272,11 +272,11 @@ Public Class EpocaRecuperacao
         Get
             ' A null school reads as 0, so only Fk_EscolaHasValue can tell a missing school from a
             ' stored 0.
-            Dim hasValue As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Fk_Escola)
-            If Not hasValue.HasValue Then
+            Dim current As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Fk_Escola)
+            If Not current.HasValue Then
                 Return 0
             Else
-                Return hasValue.Value
+                Return current.Value
             End If
         End Get
         Set(ByVal value As Integer)
@@ -291,8 +291,8 @@ Public Class EpocaRecuperacao
     <XmlIgnore()> _
     Public Property Fk_EscolaHasValue() As Boolean
         Get
-            Dim hasValue As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Fk_Escola)
-            If hasValue.HasValue Then
+            Dim current As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Fk_Escola)
+            If current.HasValue Then
                 Return True
             Else
                 Return False
@@ -301,10 +301,10 @@ Public Class EpocaRecuperacao
         Set(ByVal value As Boolean)
             ' Setting False stores null. Setting True writes 0 only when the column is null, and
             ' keeps any existing value.
-            Dim hasValue As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Fk_Escola)
+            Dim current As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Fk_Escola)
             If Not value Then
                 SetColumnValue(Columns.Fk_Escola, Nothing)
-            ElseIf value And Not hasValue.HasValue Then
+            ElseIf value And Not current.HasValue Then
                 SetColumnValue(Columns.Fk_Escola, 0)
             End If
         End Set
@@ -314,11 +314,11 @@ Public Class EpocaRecuperacao
     Public Property Ano() As Integer
         Get
             ' A null year reads as 0. Use AnoHasValue to tell null from a stored 0.
-            Dim hasValue As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Ano)
-            If Not hasValue.HasValue Then
+            Dim current As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Ano)
+            If Not current.HasValue Then
                 Return 0
             Else
-                Return hasValue.Value
+                Return current.Value
             End If
         End Get
         Set(ByVal value As Integer)
@@ -329,8 +329,8 @@ Public Class EpocaRecuperacao
     <XmlIgnore()> _
     Public Property AnoHasValue() As Boolean
         Get
-            Dim hasValue As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Ano)
-            If hasValue.HasValue Then
+            Dim current As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Ano)
+            If current.HasValue Then
                 Return True
             Else
                 Return False
@@ -338,10 +338,10 @@ Public Class EpocaRecuperacao
         End Get
         Set(ByVal value As Boolean)
             ' False clears the year to null. True writes 0 only when the column is null.
-            Dim hasValue As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Ano)
+            Dim current As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Ano)
             If Not value Then
                 SetColumnValue(Columns.Ano, Nothing)
-            ElseIf value And Not hasValue.HasValue Then
+            ElseIf value And Not current.HasValue Then
                 SetColumnValue(Columns.Ano, 0)
             End If
         End Set
@@ -371,11 +371,11 @@ Public Class EpocaRecuperacao
     Public Property Activo() As Boolean
         Get
             ' A null flag reads as False, the same as a stored False.
-            Dim hasValue As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Activo)
-            If Not hasValue.HasValue Then
+            Dim current As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Activo)
+            If Not current.HasValue Then
                 Return False
             Else
-                Return hasValue.Value
+                Return current.Value
             End If
         End Get
         Set(ByVal value As Boolean)
@@ -386,8 +386,8 @@ Public Class EpocaRecuperacao
     <XmlIgnore()> _
     Public Property ActivoHasValue() As Boolean
         Get
-            Dim hasValue As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Activo)
-            If hasValue.HasValue Then
+            Dim current As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Activo)
+            If current.HasValue Then
                 Return True
             Else
                 Return False
@@ -395,10 +395,10 @@ Public Class EpocaRecuperacao
         End Get
         Set(ByVal value As Boolean)
             ' True on a null column stores False. A stored value is left unchanged.
-            Dim hasValue As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Activo)
+            Dim current As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Activo)
             If Not value Then
                 SetColumnValue(Columns.Activo, Nothing)
-            ElseIf value And Not hasValue.HasValue Then
+            ElseIf value And Not current.HasValue Then
                 SetColumnValue(Columns.Activo, False)
             End If
         End Set
@@ -409,11 +409,11 @@ Public Class EpocaRecuperacao
         Get
             ' A null date reads as 1 January 1900. Check CreatedOnHasValue before treating that
             ' date as real.
-            Dim hasValue As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.CreatedOn)
-            If Not hasValue.HasValue Then
+            Dim current As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.CreatedOn)
+            If Not current.HasValue Then
                 Return New DateTime(1900, 1, 1)
             Else
-                Return hasValue.Value
+                Return current.Value
             End If
         End Get
         Set(ByVal value As DateTime)
@@ -424,18 +424,18 @@ Public Class EpocaRecuperacao
     <XmlIgnore()> _
     Public Property CreatedOnHasValue() As Boolean
         Get
-            Dim hasValue As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.CreatedOn)
-            If hasValue.HasValue Then
+            Dim current As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.CreatedOn)
+            If current.HasValue Then
                 Return True
             Else
                 Return False
             End If
         End Get
         Set(ByVal value As Boolean)
-            Dim hasValue As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.CreatedOn)
+            Dim current As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.CreatedOn)
             If Not value Then
                 SetColumnValue(Columns.CreatedOn, Nothing)
-            ElseIf value And Not hasValue.HasValue Then
+            ElseIf value And Not current.HasValue Then
                 ' True on a null column stores 1 January 1900, the same value the getter reports
                 ' for null.
                 SetColumnValue(Columns.CreatedOn, New DateTime(1900, 1, 1))
@@ -457,11 +457,11 @@ Public Class EpocaRecuperacao
     Public Property ModifiedOn() As DateTime
         Get
             ' A null date reads as 1 January 1900, as it does for CreatedOn.
-            Dim hasValue As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.ModifiedOn)
-            If Not hasValue.HasValue Then
+            Dim current As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.ModifiedOn)
+            If Not current.HasValue Then
                 Return New DateTime(1900, 1, 1)
             Else
-                Return hasValue.Value
+                Return current.Value
             End If
         End Get
         Set(ByVal value As DateTime)
@@ -472,18 +472,18 @@ Public Class EpocaRecuperacao
     <XmlIgnore()> _
     Public Property ModifiedOnHasValue() As Boolean
         Get
-            Dim hasValue As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.ModifiedOn)
-            If hasValue.HasValue Then
+            Dim current As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.ModifiedOn)
+            If current.HasValue Then
                 Return True
             Else
                 Return False
             End If
         End Get
         Set(ByVal value As Boolean)
-            Dim hasValue As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.ModifiedOn)
+            Dim current As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.ModifiedOn)
             If Not value Then
                 SetColumnValue(Columns.ModifiedOn, Nothing)
-            ElseIf value And Not hasValue.HasValue Then
+            ElseIf value And Not current.HasValue Then
                 SetColumnValue(Columns.ModifiedOn, New DateTime(1900, 1, 1))
             End If
         End Set
@@ -503,11 +503,11 @@ Public Class EpocaRecuperacao
     Public Property Bloqueado() As Boolean
         Get
             ' A null lock flag reads as False, so an unset record is reported as not locked.
-            Dim hasValue As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Bloqueado)
-            If Not hasValue.HasValue Then
+            Dim current As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Bloqueado)
+            If Not current.HasValue Then
                 Return False
             Else
-                Return hasValue.Value
+                Return current.Value
             End If
         End Get
         Set(ByVal value As Boolean)
@@ -518,8 +518,8 @@ Public Class EpocaRecuperacao
     <XmlIgnore()> _
     Public Property BloqueadoHasValue() As Boolean
         Get
-            Dim hasValue As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Bloqueado)
-            If hasValue.HasValue Then
+            Dim current As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Bloqueado)
+            If current.HasValue Then
                 Return True
             Else
                 Return False
@@ -527,10 +527,10 @@ Public Class EpocaRecuperacao
         End Get
         Set(ByVal value As Boolean)
             ' True on a null column stores False. False clears it to null.
-            Dim hasValue As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Bloqueado)
+            Dim current As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Bloqueado)
             If Not value Then
                 SetColumnValue(Columns.Bloqueado, Nothing)
-            ElseIf value And Not hasValue.HasValue Then
+            ElseIf value And Not current.HasValue Then
                 SetColumnValue(Columns.Bloqueado, False)
             End If
         End Set

@@ -230,10 +230,10 @@ Namespace DAL
 		Set
 			' Setting False clears the column to null. Setting True writes 0 only when the column
 			' is null and keeps any existing value.
-			Dim HasLookupValue as Integer? = GetColumnValue(Of Integer?)(Columns.Fk_Escola)
+			Dim current as Integer? = GetColumnValue(Of Integer?)(Columns.Fk_Escola)
 			If Not value Then
 				SetColumnValue(Columns.Fk_Escola, Nothing)
-			Else If value And HasLookupValue Is Nothing then
+			Else If value And current Is Nothing then
 				SetColumnValue(Columns.Fk_Escola,0)
 			End If
 		End Set
@@ -276,10 +276,10 @@ Namespace DAL
 		End Get
 		Set
 			' Setting True on a null column stores the 1900-01-01 placeholder as a real value.
-			Dim HasLookupValue as DateTime? = GetColumnValue(Of DateTime?)(Columns.CreatedOn)
+			Dim current as DateTime? = GetColumnValue(Of DateTime?)(Columns.CreatedOn)
 			If Not value Then
 				SetColumnValue(Columns.CreatedOn, Nothing)
-			Else If value And HasLookupValue Is Nothing then
+			Else If value And current Is Nothing then
 				SetColumnValue(Columns.CreatedOn,New DateTime(1900, 1, 1))
 			End If
 		End Set
@@ -319,10 +319,10 @@ Namespace DAL
 			End If
 		End Get
 		Set
-			Dim HasLookupValue as DateTime? = GetColumnValue(Of DateTime?)(Columns.ModifiedOn)
+			Dim current as DateTime? = GetColumnValue(Of DateTime?)(Columns.ModifiedOn)
 			If Not value Then
 				SetColumnValue(Columns.ModifiedOn, Nothing)
-			Else If value And HasLookupValue Is Nothing then
+			Else If value And current Is Nothing then
 				SetColumnValue(Columns.ModifiedOn,New DateTime(1900, 1, 1))
 			End If
 		End Set

@@ -424,14 +424,14 @@ Namespace DAL
                 Return GetColumnValue(Of System.Nullable(Of Double))(Columns.CargaHorariaTotal).HasValue
             End Get
             Set(ByVal value As Boolean)
-                Dim item As System.Nullable(Of Double) = GetColumnValue(Of System.Nullable(Of Double))(Columns.CargaHorariaTotal)
+                Dim current As System.Nullable(Of Double) = GetColumnValue(Of System.Nullable(Of Double))(Columns.CargaHorariaTotal)
                 ' False always clears the column to NULL.
                 If Not value Then
                     SetColumnValue(Columns.CargaHorariaTotal, CType(Nothing, System.Nullable(Of Double)))
                 Else
                     ' True writes 0 only when the column is NULL. An existing value is kept as it
                     ' is.
-                    If value And Not item.HasValue Then
+                    If value And Not current.HasValue Then
                         SetColumnValue(Columns.CargaHorariaTotal, 0)
                     End If
                 End If
@@ -470,11 +470,11 @@ Namespace DAL
                 Return GetColumnValue(Of System.Nullable(Of Integer))(Columns.Fk_GrupoOpcaoDisciplinar).HasValue
             End Get
             Set(ByVal value As Boolean)
-                Dim item As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Fk_GrupoOpcaoDisciplinar)
+                Dim current As System.Nullable(Of Integer) = GetColumnValue(Of System.Nullable(Of Integer))(Columns.Fk_GrupoOpcaoDisciplinar)
                 If Not value Then
                     SetColumnValue(Columns.Fk_GrupoOpcaoDisciplinar, CType(Nothing, System.Nullable(Of Integer)))
                 Else
-                    If value And Not item.HasValue Then
+                    If value And Not current.HasValue Then
                         ' Fills a NULL group with 0. A group already set is left unchanged.
                         SetColumnValue(Columns.Fk_GrupoOpcaoDisciplinar, CType(0, System.Nullable(Of Integer)))
                     End If
@@ -535,11 +535,11 @@ Namespace DAL
                 Return GetColumnValue(Of System.Nullable(Of DateTime))(Columns.CreatedOn).HasValue
             End Get
             Set(ByVal value As Boolean)
-                Dim item As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.CreatedOn)
+                Dim current As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.CreatedOn)
                 If Not value Then
                     SetColumnValue(Columns.CreatedOn, CType(Nothing, System.Nullable(Of DateTime)))
                 Else
-                    If value And Not item.HasValue Then
+                    If value And Not current.HasValue Then
                         ' Stores the same sentinel the getter returns for NULL. The getter result
                         ' does not change, but the column becomes non-NULL.
                         SetColumnValue(Columns.CreatedOn, CType(New DateTime(1900, 1, 1), System.Nullable(Of DateTime)))
@@ -578,11 +578,11 @@ Namespace DAL
                 Return GetColumnValue(Of System.Nullable(Of DateTime))(Columns.ModifiedOn).HasValue
             End Get
             Set(ByVal value As Boolean)
-                Dim item As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.ModifiedOn)
+                Dim current As System.Nullable(Of DateTime) = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.ModifiedOn)
                 If Not value Then
                     SetColumnValue(Columns.ModifiedOn, CType(Nothing, System.Nullable(Of DateTime)))
                 Else
-                    If value And Not item.HasValue Then
+                    If value And Not current.HasValue Then
                         SetColumnValue(Columns.ModifiedOn, CType(New DateTime(1900, 1, 1), System.Nullable(Of DateTime)))
                     End If
                 End If
@@ -620,11 +620,11 @@ Namespace DAL
                 Return GetColumnValue(Of System.Nullable(Of Boolean))(Columns.MatrizOficial).HasValue
             End Get
             Set(ByVal value As Boolean)
-                Dim item As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.MatrizOficial)
+                Dim current As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.MatrizOficial)
                 If Not value Then
                     SetColumnValue(Columns.MatrizOficial, CType(Nothing, System.Nullable(Of Boolean)))
                 Else
-                    If value And Not item.HasValue Then
+                    If value And Not current.HasValue Then
                         SetColumnValue(Columns.MatrizOficial, CType(False, System.Nullable(Of Boolean)))
                     End If
                 End If
@@ -651,11 +651,11 @@ Namespace DAL
                 Return GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Ativo).HasValue
             End Get
             Set(ByVal value As Boolean)
-                Dim item As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Ativo)
+                Dim current As System.Nullable(Of Boolean) = GetColumnValue(Of System.Nullable(Of Boolean))(Columns.Ativo)
                 If Not value Then
                     SetColumnValue(Columns.Ativo, CType(Nothing, System.Nullable(Of Boolean)))
                 Else
-                    If value And Not item.HasValue Then
+                    If value And Not current.HasValue Then
                         SetColumnValue(Columns.Ativo, CType(False, System.Nullable(Of Boolean)))
                     End If
                 End If

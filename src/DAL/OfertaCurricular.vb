@@ -291,12 +291,12 @@ Namespace DAL
                 Return GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_MatrizCurricular) IsNot Nothing
             End Get
             Set(ByVal value As Boolean)
-                Dim deviceCategory As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_MatrizCurricular)
+                Dim current As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_MatrizCurricular)
                 ' False clears the column to NULL. True fills in 0 only when the column is NULL,
                 ' so an existing value survives: 7 stays 7, and NULL becomes 0.
                 If (Not value) Then
                     SetColumnValue(Columns.Fk_MatrizCurricular, Nothing)
-                ElseIf (value And deviceCategory Is Nothing) Then
+                ElseIf (value And current Is Nothing) Then
                     SetColumnValue(Columns.Fk_MatrizCurricular, 0)
                 End If
             End Set
@@ -320,10 +320,10 @@ Namespace DAL
                 Return GetColumnValue(Of Nullable(Of Double))(Columns.CargaHoraria) IsNot Nothing
             End Get
             Set(ByVal value As Boolean)
-                Dim deviceCategory As Nullable(Of Double) = GetColumnValue(Of Nullable(Of Double))(Columns.CargaHoraria)
+                Dim current As Nullable(Of Double) = GetColumnValue(Of Nullable(Of Double))(Columns.CargaHoraria)
                 If (Not value) Then
                     SetColumnValue(Columns.CargaHoraria, Nothing)
-                ElseIf (value And deviceCategory Is Nothing) Then
+                ElseIf (value And current Is Nothing) Then
                     SetColumnValue(Columns.CargaHoraria, 0)
                 End If
             End Set
@@ -346,10 +346,10 @@ Namespace DAL
                 Return GetColumnValue(Of Nullable(Of Integer))(Columns.Ordem) IsNot Nothing
             End Get
             Set(ByVal value As Boolean)
-                Dim deviceCategory As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Ordem)
+                Dim current As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Ordem)
                 If (Not value) Then
                     SetColumnValue(Columns.Ordem, Nothing)
-                ElseIf (value And deviceCategory Is Nothing) Then
+                ElseIf (value And current Is Nothing) Then
                     SetColumnValue(Columns.Ordem, 0)
                 End If
             End Set
@@ -372,10 +372,10 @@ Namespace DAL
                 Return GetColumnValue(Of Nullable(Of Integer))(Columns.NumMaximoFaltas) IsNot Nothing
             End Get
             Set(ByVal value As Boolean)
-                Dim deviceCategory As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.NumMaximoFaltas)
+                Dim current As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.NumMaximoFaltas)
                 If (Not value) Then
                     SetColumnValue(Columns.NumMaximoFaltas, Nothing)
-                ElseIf (value And deviceCategory Is Nothing) Then
+                ElseIf (value And current Is Nothing) Then
                     SetColumnValue(Columns.NumMaximoFaltas, 0)
                 End If
             End Set
@@ -398,10 +398,10 @@ Namespace DAL
                 Return GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Turma) IsNot Nothing
             End Get
             Set(ByVal value As Boolean)
-                Dim deviceCategory As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Turma)
+                Dim current As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Turma)
                 If (Not value) Then
                     SetColumnValue(Columns.Fk_Turma, Nothing)
-                ElseIf (value And deviceCategory Is Nothing) Then
+                ElseIf (value And current Is Nothing) Then
                     SetColumnValue(Columns.Fk_Turma, 0)
                 End If
             End Set
@@ -424,10 +424,10 @@ Namespace DAL
                 Return GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Escola) IsNot Nothing
             End Get
             Set(ByVal value As Boolean)
-                Dim deviceCategory As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Escola)
+                Dim current As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Escola)
                 If (Not value) Then
                     SetColumnValue(Columns.Fk_Escola, Nothing)
-                ElseIf (value And deviceCategory Is Nothing) Then
+                ElseIf (value And current Is Nothing) Then
                     SetColumnValue(Columns.Fk_Escola, 0)
                 End If
             End Set
@@ -511,10 +511,10 @@ Namespace DAL
                 Return GetColumnValue(Of Nullable(Of Integer))(Columns.NumMaxFaltInjustificadas) IsNot Nothing
             End Get
             Set(ByVal value As Boolean)
-                Dim deviceCategory As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.NumMaxFaltInjustificadas)
+                Dim current As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.NumMaxFaltInjustificadas)
                 If (Not value) Then
                     SetColumnValue(Columns.NumMaxFaltInjustificadas, Nothing)
-                ElseIf (value And deviceCategory Is Nothing) Then
+                ElseIf (value And current Is Nothing) Then
                     SetColumnValue(Columns.NumMaxFaltInjustificadas, 0)
                 End If
             End Set

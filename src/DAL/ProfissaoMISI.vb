@@ -274,11 +274,11 @@ Public Class ProfissaoMISI
                End If
             End Get
             Set(ByVal value As Boolean)
-                Dim hasValue = GetColumnValue(Of Nullable(Of Integer))(Columns.IDWingaN)
+                Dim current = GetColumnValue(Of Nullable(Of Integer))(Columns.IDWingaN)
                 ' False stores null.
                 If Not value Then
                     SetColumnValue(Columns.IDWingaN, Nothing)
-                ElseIf (value And hasValue Is Nothing) Then
+                ElseIf (value And current Is Nothing) Then
                     SetColumnValue(Columns.IDWingaN, CType(Nothing, Integer))
                 End If
             End Set

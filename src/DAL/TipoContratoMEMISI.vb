@@ -169,10 +169,10 @@ Namespace DAL
 			Set
 				' Setting this to False clears the column to null. Setting it to True writes 0
 				' only when the column is null, so an existing value is kept.
-				Dim value_IsNullable As Integer? = GetColumnValue(Of Integer?)(Columns.CodME)
+				Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.CodME)
 				If Not value Then
 					SetColumnValue(Columns.CodME, Nothing)
-				ElseIf value And Not value_IsNullable.HasValue Then
+				ElseIf value And Not current.HasValue Then
 					SetColumnValue(Columns.CodME, CInt(0))
 				End If
 			End Set

@@ -229,10 +229,10 @@ Namespace DAL
 			Set(ByVal value As Boolean)
 				' Setting False writes NULL. Setting True writes 0 only when the column is NULL
 				' and otherwise keeps the current value.
-				Dim hasValue As Nullable(Of Integer) = Me.GetColumnValue(Of Nullable(Of Integer))(Columns.CodigoMISI)
+				Dim current As Nullable(Of Integer) = Me.GetColumnValue(Of Nullable(Of Integer))(Columns.CodigoMISI)
 				If Not value Then
 					SetColumnValue(Columns.CodigoMISI, Nothing)
-				ElseIf value And Not hasValue.HasValue Then
+				ElseIf value And Not current.HasValue Then
 					SetColumnValue(Columns.CodigoMISI, CType(0, Integer))
 				End If
 			End Set
@@ -271,10 +271,10 @@ Namespace DAL
 				Return Not Me.GetColumnValue(Of Nullable(Of DateTime))(Columns.CreatedOn) Is Nothing
 			End Get
 			Set(ByVal value As Boolean)
-				Dim hasValue As Nullable(Of DateTime) = Me.GetColumnValue(Of Nullable(Of DateTime))(Columns.CreatedOn)
+				Dim current As Nullable(Of DateTime) = Me.GetColumnValue(Of Nullable(Of DateTime))(Columns.CreatedOn)
 				If Not value Then
 					SetColumnValue(Columns.CreatedOn, Nothing)
-				ElseIf value And Not hasValue.HasValue Then
+				ElseIf value And Not current.HasValue Then
 					' True on a NULL column stores the same 1900-01-01 placeholder that the getter
 					' returns.
 					SetColumnValue(Columns.CreatedOn, CType(New DateTime(1900, 1, 1), DateTime))
@@ -315,10 +315,10 @@ Namespace DAL
 				Return Not Me.GetColumnValue(Of Nullable(Of DateTime))(Columns.ModifiedOn) Is Nothing
 			End Get
 			Set(ByVal value As Boolean)
-				Dim hasValue As Nullable(Of DateTime) = Me.GetColumnValue(Of Nullable(Of DateTime))(Columns.ModifiedOn)
+				Dim current As Nullable(Of DateTime) = Me.GetColumnValue(Of Nullable(Of DateTime))(Columns.ModifiedOn)
 				If Not value Then
 					SetColumnValue(Columns.ModifiedOn, Nothing)
-				ElseIf value And Not hasValue.HasValue Then
+				ElseIf value And Not current.HasValue Then
 					SetColumnValue(Columns.ModifiedOn, CType(New DateTime(1900, 1, 1), DateTime))
 				End If
 			End Set

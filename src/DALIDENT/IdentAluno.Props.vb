@@ -112,13 +112,13 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                ' Despite its name, isNull holds the current column value. It decides whether a
-                ' True assignment needs to write a default.
-                Dim isNull As DateTime? = GetColumnValue(Of DateTime?)(Columns.Nascimento)
+                ' The current column value decides whether a True assignment needs to write a
+                ' default.
+                Dim current As DateTime? = GetColumnValue(Of DateTime?)(Columns.Nascimento)
                 If value = False Then
                     ' False clears the column to NULL whatever it held before.
                     SetColumnValue(Columns.Nascimento, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     ' True on a NULL column stores 1900-01-01, the same value the getter shows for
                     ' NULL. The visible date stays the same while NascimentoHasValue turns True.
                     SetColumnValue(Columns.Nascimento, New DateTime(1900, 1, 1))
@@ -157,11 +157,11 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Bi)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Bi)
                 If value = False Then
                     ' The column becomes NULL, and Bi will then read 0.
                     SetColumnValue(Columns.Bi, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     ' Writes 0, matching what Bi already returns for NULL. Only BiHasValue
                     ' changes.
                     SetColumnValue(Columns.Bi, 0)
@@ -198,10 +198,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As DateTime? = GetColumnValue(Of DateTime?)(Columns.Data_Bi)
+                Dim current As DateTime? = GetColumnValue(Of DateTime?)(Columns.Data_Bi)
                 If value = False Then
                     SetColumnValue(Columns.Data_Bi, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     ' Uses the same 1900-01-01 default as the getter, so reading Data_Bi gives the
                     ' same date before and after.
                     SetColumnValue(Columns.Data_Bi, New DateTime(1900, 1, 1))
@@ -299,10 +299,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Boolean? = GetColumnValue(Of Boolean?)(Columns.Deslocado)
+                Dim current As Boolean? = GetColumnValue(Of Boolean?)(Columns.Deslocado)
                 If value = False Then
                     SetColumnValue(Columns.Deslocado, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     ' True on a NULL column stores False, so Deslocado still reads False
                     ' afterwards and only DeslocadoHasValue changes.
                     SetColumnValue(Columns.Deslocado, False)
@@ -338,10 +338,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Tempo_Percurso)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Tempo_Percurso)
                 If value = False Then
                     SetColumnValue(Columns.Tempo_Percurso, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     ' Writes 0 only when the column is NULL; an existing value is kept.
                     SetColumnValue(Columns.Tempo_Percurso, 0)
                 End If
@@ -387,10 +387,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Boolean? = GetColumnValue(Of Boolean?)(Columns.Fotografia)
+                Dim current As Boolean? = GetColumnValue(Of Boolean?)(Columns.Fotografia)
                 If value = False Then
                     SetColumnValue(Columns.Fotografia, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     ' Stores False, so Fotografia keeps reading False and only FotografiaHasValue
                     ' turns True.
                     SetColumnValue(Columns.Fotografia, False)
@@ -426,10 +426,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Servico_Social)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Servico_Social)
                 If value = False Then
                     SetColumnValue(Columns.Id_Servico_Social, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     ' This stores a real 0 in the column, so it holds 0 rather than NULL from then
                     ' on.
                     SetColumnValue(Columns.Id_Servico_Social, 0)
@@ -465,12 +465,12 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Naturalidade)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Naturalidade)
                 If value = False Then
                     ' Clearing goes through this setter, because assigning Id_Naturalidade always
                     ' stores a value.
                     SetColumnValue(Columns.Id_Naturalidade, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     SetColumnValue(Columns.Id_Naturalidade, 0)
                 End If
             End Set
@@ -503,10 +503,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Nacionalidade)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Nacionalidade)
                 If value = False Then
                     SetColumnValue(Columns.Id_Nacionalidade, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     SetColumnValue(Columns.Id_Nacionalidade, 0)
                 End If
             End Set
@@ -540,10 +540,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Codigo_Postal)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Codigo_Postal)
                 If value = False Then
                     SetColumnValue(Columns.Id_Codigo_Postal, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     SetColumnValue(Columns.Id_Codigo_Postal, 0)
                 End If
             End Set
@@ -577,10 +577,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Deficiencia)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Deficiencia)
                 If value = False Then
                     SetColumnValue(Columns.Codigo_Deficiencia, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     ' Writes 0 only when the column is NULL; an existing code is left unchanged.
                     SetColumnValue(Columns.Codigo_Deficiencia, 0)
                 End If
@@ -614,10 +614,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Transporte)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Transporte)
                 If value = False Then
                     SetColumnValue(Columns.Codigo_Transporte, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     SetColumnValue(Columns.Codigo_Transporte, 0)
                 End If
             End Set
@@ -650,10 +650,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Nivel_Pai)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Nivel_Pai)
                 If value = False Then
                     SetColumnValue(Columns.Codigo_Nivel_Pai, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     SetColumnValue(Columns.Codigo_Nivel_Pai, 0)
                 End If
             End Set
@@ -686,10 +686,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Nivel_Mae)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Nivel_Mae)
                 If value = False Then
                     SetColumnValue(Columns.Codigo_Nivel_Mae, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     SetColumnValue(Columns.Codigo_Nivel_Mae, 0)
                 End If
             End Set
@@ -722,10 +722,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Socio_Pai)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Socio_Pai)
                 If value = False Then
                     SetColumnValue(Columns.Codigo_Socio_Pai, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     SetColumnValue(Columns.Codigo_Socio_Pai, 0)
                 End If
             End Set
@@ -758,10 +758,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Socio_Mae)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Codigo_Socio_Mae)
                 If value = False Then
                     SetColumnValue(Columns.Codigo_Socio_Mae, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     SetColumnValue(Columns.Codigo_Socio_Mae, 0)
                 End If
             End Set
@@ -797,10 +797,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Utilizador)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Utilizador)
                 If value = False Then
                     SetColumnValue(Columns.Id_Utilizador, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     SetColumnValue(Columns.Id_Utilizador, 0)
                 End If
             End Set
@@ -833,10 +833,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Posto)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Id_Posto)
                 If value = False Then
                     SetColumnValue(Columns.Id_Posto, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     SetColumnValue(Columns.Id_Posto, 0)
                 End If
             End Set
@@ -871,10 +871,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As DateTime? = GetColumnValue(Of DateTime?)(Columns.Data_Alt)
+                Dim current As DateTime? = GetColumnValue(Of DateTime?)(Columns.Data_Alt)
                 If value = False Then
                     SetColumnValue(Columns.Data_Alt, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     ' Stores the same 1900-01-01 default the getter shows for NULL.
                     SetColumnValue(Columns.Data_Alt, New DateTime(1900, 1, 1))
                 End If
@@ -909,10 +909,10 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As DateTime? = GetColumnValue(Of DateTime?)(Columns.Hora_Alt)
+                Dim current As DateTime? = GetColumnValue(Of DateTime?)(Columns.Hora_Alt)
                 If value = False Then
                     SetColumnValue(Columns.Hora_Alt, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     ' Stores 1900-01-01 at 00:00, the same value the getter already returns for
                     ' NULL.
                     SetColumnValue(Columns.Hora_Alt, New DateTime(1900, 1, 1))
@@ -947,11 +947,11 @@ Namespace DALIDENT
                 End If
             End Get
             Set(ByVal value As Boolean)
-                Dim isNull As Integer? = GetColumnValue(Of Integer?)(Columns.Id_GrupoCultural)
+                Dim current As Integer? = GetColumnValue(Of Integer?)(Columns.Id_GrupoCultural)
                 If value = False Then
                     ' Clears to NULL; Id_GrupoCultural will then read 0.
                     SetColumnValue(Columns.Id_GrupoCultural, Nothing)
-                ElseIf value And isNull.HasValue = False Then
+                ElseIf value And current.HasValue = False Then
                     SetColumnValue(Columns.Id_GrupoCultural, 0)
                 End If
             End Set

@@ -394,13 +394,13 @@ Namespace DALIDENT
 				Return GetColumnValue(Of Nullable(Of Boolean))(Columns.Apagado) IsNot Nothing
 			End Get
 			Set(ByVal value As Boolean)	
-				Dim hasValue As Nullable(Of Boolean) = GetColumnValue(Of Nullable(Of Boolean))(Columns.Apagado)
+				Dim current As Nullable(Of Boolean) = GetColumnValue(Of Nullable(Of Boolean))(Columns.Apagado)
 				' Setting False writes NULL. Setting True replaces only a NULL, with False; an
 				' existing value is kept.
 				If Not value Then
 					SetColumnValue(Columns.Apagado, Nothing)
 				Else
-					If value And Not hasValue.HasValue Then
+					If value And Not current.HasValue Then
 						SetColumnValue(Columns.Apagado, False)
 					End If
 				End If
@@ -436,12 +436,12 @@ Namespace DALIDENT
 				Return GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Escola) IsNot Nothing
 			End Get
 			Set(ByVal value As Boolean)	
-				Dim hasValue As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Escola)
+				Dim current As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Escola)
 				' False writes NULL. True writes 0 only when the column is currently NULL.
 				If Not value Then
 					SetColumnValue(Columns.Fk_Escola, Nothing)
 				Else
-					If value And Not hasValue.HasValue Then
+					If value And Not current.HasValue Then
 						SetColumnValue(Columns.Fk_Escola, 0)
 					End If
 				End If
@@ -466,13 +466,13 @@ Namespace DALIDENT
 				Return GetColumnValue(Of Nullable(Of DateTime))(Columns.CreatedOn) IsNot Nothing
 			End Get
 			Set(ByVal value As Boolean)	
-				Dim hasValue As Nullable(Of DateTime) = GetColumnValue(Of Nullable(Of DateTime))(Columns.CreatedOn)
+				Dim current As Nullable(Of DateTime) = GetColumnValue(Of Nullable(Of DateTime))(Columns.CreatedOn)
 				' False writes NULL. True writes 1 January 1900 only when the column is currently
 				' NULL.
 				If Not value Then
 					SetColumnValue(Columns.CreatedOn, Nothing)
 				Else
-					If value And Not hasValue.HasValue Then
+					If value And Not current.HasValue Then
 						SetColumnValue(Columns.CreatedOn, New DateTime(1900, 1, 1))
 					End If
 				End If
@@ -507,13 +507,13 @@ Namespace DALIDENT
 				Return GetColumnValue(Of Nullable(Of DateTime))(Columns.ModifiedOn) IsNot Nothing
 			End Get
 			Set(ByVal value As Boolean)	
-				Dim hasValue As Nullable(Of DateTime) = GetColumnValue(Of Nullable(Of DateTime))(Columns.ModifiedOn)
+				Dim current As Nullable(Of DateTime) = GetColumnValue(Of Nullable(Of DateTime))(Columns.ModifiedOn)
 				' False writes NULL. True writes 1 January 1900 only when the column is currently
 				' NULL.
 				If Not value Then
 					SetColumnValue(Columns.ModifiedOn, Nothing)
 				Else
-					If value And Not hasValue.HasValue Then
+					If value And Not current.HasValue Then
 						SetColumnValue(Columns.ModifiedOn, New DateTime(1900, 1, 1))
 					End If
 				End If
@@ -547,12 +547,12 @@ Namespace DALIDENT
 				Return GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Pessoal) IsNot Nothing
 			End Get
 			Set(ByVal value As Boolean)	
-				Dim hasValue As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Pessoal)
+				Dim current As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Pessoal)
 				' False writes NULL. True writes 0 only when the column is currently NULL.
 				If Not value Then
 					SetColumnValue(Columns.Fk_Pessoal, Nothing)
 				Else
-					If value And Not hasValue.HasValue Then
+					If value And Not current.HasValue Then
 						SetColumnValue(Columns.Fk_Pessoal, 0)
 					End If
 				End If
@@ -577,12 +577,12 @@ Namespace DALIDENT
 				Return GetColumnValue(Of Nullable(Of Boolean))(Columns.ProfessorExternoEscola) IsNot Nothing
 			End Get
 			Set(ByVal value As Boolean)	
-				Dim hasValue As Nullable(Of Boolean) = GetColumnValue(Of Nullable(Of Boolean))(Columns.ProfessorExternoEscola)
+				Dim current As Nullable(Of Boolean) = GetColumnValue(Of Nullable(Of Boolean))(Columns.ProfessorExternoEscola)
 				' False writes NULL. True writes False only when the column is currently NULL.
 				If Not value Then
 					SetColumnValue(Columns.ProfessorExternoEscola, Nothing)
 				Else
-					If value And Not hasValue.HasValue Then
+					If value And Not current.HasValue Then
 						SetColumnValue(Columns.ProfessorExternoEscola, False)
 					End If
 				End If
