@@ -22,7 +22,7 @@ Namespace DAL
             ' Walks from the last index down, so removing an item never shifts the indexes still
             ' to be visited.
             For i As Integer = Me.Count - 1 To 0 Step -1
-                Dim item As ActasDireccaoCurso = DirectCast(Me(i), ActasDireccaoCurso)
+                Dim item As ActasDireccaoCurso = Me(i)
 
                 For Each Where As Where In wheres
                     Dim remove As Boolean = False

@@ -268,7 +268,7 @@ Namespace DAL
                 If Not value Then
                     SetColumnValue(Columns.Fk_Escola, Nothing)
                 ElseIf value And tmpValue Is Nothing Then
-                    SetColumnValue(Columns.Fk_Escola, CType(0, Integer))
+                    SetColumnValue(Columns.Fk_Escola, 0)
                 End If
             End Set
         End Property
@@ -303,7 +303,7 @@ Namespace DAL
                 If Not value Then
                     SetColumnValue(Columns.CreatedOn, Nothing)
                 ElseIf value And tmpValue Is Nothing Then
-                    SetColumnValue(Columns.CreatedOn, CType(New DateTime(1900, 1, 1), DateTime))
+                    SetColumnValue(Columns.CreatedOn, New DateTime(1900, 1, 1))
                 End If
             End Set
         End Property
@@ -348,7 +348,7 @@ Namespace DAL
                 If Not value Then
                     SetColumnValue(Columns.ModifiedOn, Nothing)
                 ElseIf value And tmpValue Is Nothing Then
-                    SetColumnValue(Columns.ModifiedOn, CType(New DateTime(1900, 1, 1), DateTime))
+                    SetColumnValue(Columns.ModifiedOn, New DateTime(1900, 1, 1))
                 End If
             End Set
         End Property
@@ -778,7 +778,7 @@ Namespace DAL
                 If Not value Then
                     SetColumnValue(Columns.IDWinga, Nothing)
                 ElseIf value And tmpValue Is Nothing Then
-                    SetColumnValue(Columns.IDWinga, CType(0, Integer))
+                    SetColumnValue(Columns.IDWinga, 0)
                 End If
             End Set
         End Property

@@ -261,7 +261,7 @@ Namespace DAL
 				If Not value Then
 					SetColumnValue(Columns.Ordem, Nothing)
 				ElseIf value And Not current.HasValue Then
-					SetColumnValue(Columns.Ordem, CType(0, Integer))
+					SetColumnValue(Columns.Ordem, 0)
 				End If
 			End Set
 		End Property
@@ -302,7 +302,7 @@ Namespace DAL
 				If Not value Then
 					SetColumnValue(Columns.Id_Dapp, Nothing)
 				ElseIf value And Not current.HasValue Then
-					SetColumnValue(Columns.Id_Dapp, CType(0, Integer))
+					SetColumnValue(Columns.Id_Dapp, 0)
 				End If
 			End Set
 		End Property

@@ -293,7 +293,7 @@ Partial Public Class EquipaPedagogicaActa
             If Not value Then
                 SetColumnValue(Columns.Fk_Turma, Nothing)
             ElseIf value And Not result.HasValue Then
-                SetColumnValue(Columns.Fk_Turma, CType(0, Int32))
+                SetColumnValue(Columns.Fk_Turma, 0)
             End If
         End Set
     End Property
@@ -367,7 +367,7 @@ Partial Public Class EquipaPedagogicaActa
             If Not value Then
                 SetColumnValue(Columns.Fk_Presidente, Nothing)
             ElseIf value And Not result.HasValue Then
-                SetColumnValue(Columns.Fk_Presidente, CType(0, Int32))
+                SetColumnValue(Columns.Fk_Presidente, 0)
             End If
         End Set
     End Property
@@ -396,7 +396,7 @@ Partial Public Class EquipaPedagogicaActa
             If Not value Then
                 SetColumnValue(Columns.Fk_Secretario, Nothing)
             ElseIf value And Not result.HasValue Then
-                SetColumnValue(Columns.Fk_Secretario, CType(0, Int32))
+                SetColumnValue(Columns.Fk_Secretario, 0)
             End If
         End Set
     End Property
@@ -515,7 +515,7 @@ Partial Public Class EquipaPedagogicaActa
             If Not value Then
                 SetColumnValue(Columns.ActaBloqueada, Nothing)
             ElseIf value And Not result.HasValue Then
-                SetColumnValue(Columns.ActaBloqueada, CType(False, Boolean))
+                SetColumnValue(Columns.ActaBloqueada, False)
             End If
         End Set
     End Property

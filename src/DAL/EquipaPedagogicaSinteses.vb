@@ -424,7 +424,7 @@ Public Class EquipaPedagogicaSintese
 			' A null date reads as 1 January 1900, not DateTime.MinValue.
 			Dim ret as Nullable(Of DateTime) = GetColumnValue(Of Nullable(Of DateTime))(Columns.CreatedOn)
             If Not ret.HasValue Then
-                Return CType(New DateTime(1900,1,1), DateTime)
+                Return New DateTime(1900,1,1)
             Else
                 Return ret.Value
             End If
@@ -450,7 +450,7 @@ Public Class EquipaPedagogicaSintese
             ElseIf value = True And Not item.HasValue Then
                 ' Setting True on a null column stores 1900-01-01, the same value the getter
                 ' reports for null.
-                SetColumnValue(Columns.CreatedOn, CType(New DateTime(1900,1,1), DateTime))
+                SetColumnValue(Columns.CreatedOn, New DateTime(1900,1,1))
             End If
         End Set
     End Property
@@ -470,7 +470,7 @@ Public Class EquipaPedagogicaSintese
 		Get
 			Dim ret as Nullable(Of DateTime) = GetColumnValue(Of Nullable(Of DateTime))(Columns.ModifiedOn)
             If Not ret.HasValue Then
-                Return CType(New DateTime(1900,1,1), DateTime)
+                Return New DateTime(1900,1,1)
             Else
                 Return ret.Value
             End If
@@ -494,7 +494,7 @@ Public Class EquipaPedagogicaSintese
             If value = False Then
                 SetColumnValue(Columns.ModifiedOn, Nothing)
             ElseIf value = True And Not item.HasValue Then
-                SetColumnValue(Columns.ModifiedOn, CType(New DateTime(1900,1,1), DateTime))
+                SetColumnValue(Columns.ModifiedOn, New DateTime(1900,1,1))
             End If
         End Set
     End Property

@@ -230,7 +230,7 @@ Namespace DAL
 					Me.SetColumnValue(Columns.CodFormacao, Nothing)
 					'if we're turning it on, then check if it already has a value in the database - if so, do nothing
 				ElseIf (fieldHasValue And Not fieldValue.HasValue) Then
-					Me.SetColumnValue(Columns.CodFormacao, DirectCast(0, Integer))
+					Me.SetColumnValue(Columns.CodFormacao, 0)
 				End If
 			End Set
 		End Property
@@ -275,7 +275,7 @@ Namespace DAL
 					Me.SetColumnValue(Columns.IDWinga, Nothing)
 					'if we're turning it on, then check if it already has a value in the database - if so, do nothing
 				ElseIf (fieldHasValue And Not fieldValue.HasValue) Then
-					Me.SetColumnValue(Columns.IDWinga, DirectCast(0, Integer))
+					Me.SetColumnValue(Columns.IDWinga, 0)
 				End If
 			End Set
 		End Property

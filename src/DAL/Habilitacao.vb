@@ -302,7 +302,7 @@ Public Class Habilitacao
             Dim colvalue As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.Fk_Matricula)
             ' A NULL column reads as 0, exactly like a stored 0. Callers that must tell "not
             ' recorded" apart from a real zero have to check Fk_MatriculaHasValue.
-            Return If(colvalue Is Nothing, CType(0, Integer), CType(colvalue, Integer))
+            Return If(colvalue Is Nothing, 0, CType(colvalue, Integer))
         End Get
         Set(ByVal value As Integer)
             SetColumnValue(Columns.Fk_Matricula, value)
@@ -328,7 +328,7 @@ Public Class Habilitacao
             If Not value Then
                 SetColumnValue(Columns.Fk_Matricula, Nothing)
             ElseIf value And nullable__Integer Is Nothing Then
-                SetColumnValue(Columns.Fk_Matricula, CType(0, Integer))
+                SetColumnValue(Columns.Fk_Matricula, 0)
             End If
         End Set
     End Property
@@ -526,7 +526,7 @@ Public Class Habilitacao
     Public Property TermoLivro() As Integer
         Get
             Dim colvalue As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.TermoLivro)
-            Return If(colvalue Is Nothing, CType(0, Integer), CType(colvalue, Integer))
+            Return If(colvalue Is Nothing, 0, CType(colvalue, Integer))
         End Get
         Set(ByVal value As Integer)
             SetColumnValue(Columns.TermoLivro, value)
@@ -547,7 +547,7 @@ Public Class Habilitacao
             If Not value Then
                 SetColumnValue(Columns.TermoLivro, Nothing)
             ElseIf value And nullable__Integer Is Nothing Then
-                SetColumnValue(Columns.TermoLivro, CType(0, Integer))
+                SetColumnValue(Columns.TermoLivro, 0)
             End If
         End Set
     End Property
@@ -556,7 +556,7 @@ Public Class Habilitacao
     Public Property TermoFolha() As Integer
         Get
             Dim colvalue As Nullable(Of Integer) = GetColumnValue(Of Nullable(Of Integer))(Columns.TermoFolha)
-            Return If(colvalue Is Nothing, CType(0, Integer), CType(colvalue, Integer))
+            Return If(colvalue Is Nothing, 0, CType(colvalue, Integer))
         End Get
         Set(ByVal value As Integer)
             SetColumnValue(Columns.TermoFolha, value)
@@ -577,7 +577,7 @@ Public Class Habilitacao
             If Not value Then
                 SetColumnValue(Columns.TermoFolha, Nothing)
             ElseIf value And nullable__Integer Is Nothing Then
-                SetColumnValue(Columns.TermoFolha, CType(0, Integer))
+                SetColumnValue(Columns.TermoFolha, 0)
             End If
         End Set
     End Property

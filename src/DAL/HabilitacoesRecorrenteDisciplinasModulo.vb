@@ -374,7 +374,7 @@ Namespace DAL
                 ' fallback stays within the range of SQL Server datetime. Use DataNotaHasValue to
                 ' tell it apart from a real date.
                 Dim ret = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.DataNota)
-                Return If(ret.HasValue, ret.Value, CType(New DateTime(1900, 1, 1), DateTime))
+                Return If(ret.HasValue, ret.Value, New DateTime(1900, 1, 1))
             End Get
             Set(ByVal value As DateTime)
                 SetColumnValue(Columns.DataNota, value)
@@ -393,7 +393,7 @@ Namespace DAL
                 If False = value Then
                     SetColumnValue(Columns.DataNota, Nothing)
                 ElseIf value And Not ret.HasValue Then
-                    SetColumnValue(Columns.DataNota, CType(New DateTime(1900, 1, 1), DateTime))
+                    SetColumnValue(Columns.DataNota, New DateTime(1900, 1, 1))
                 End If
             End Set
         End Property
@@ -487,7 +487,7 @@ Namespace DAL
             Get
                 ' A null CreatedOn reads as 1 January 1900, like the other date columns.
                 Dim ret = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.CreatedOn)
-                Return If(ret.HasValue, ret.Value, CType(New DateTime(1900, 1, 1), DateTime))
+                Return If(ret.HasValue, ret.Value, New DateTime(1900, 1, 1))
             End Get
             Set(ByVal value As DateTime)
                 SetColumnValue(Columns.CreatedOn, value)
@@ -504,7 +504,7 @@ Namespace DAL
                 If False = value Then
                     SetColumnValue(Columns.CreatedOn, Nothing)
                 ElseIf value And Not ret.HasValue Then
-                    SetColumnValue(Columns.CreatedOn, CType(New DateTime(1900, 1, 1), DateTime))
+                    SetColumnValue(Columns.CreatedOn, New DateTime(1900, 1, 1))
                 End If
             End Set
         End Property
@@ -524,7 +524,7 @@ Namespace DAL
             Get
                 ' A null ModifiedOn reads as 1 January 1900, like the other date columns.
                 Dim ret = GetColumnValue(Of System.Nullable(Of DateTime))(Columns.ModifiedOn)
-                Return If(ret.HasValue, ret.Value, CType(New DateTime(1900, 1, 1), DateTime))
+                Return If(ret.HasValue, ret.Value, New DateTime(1900, 1, 1))
             End Get
             Set(ByVal value As DateTime)
                 SetColumnValue(Columns.ModifiedOn, value)
@@ -541,7 +541,7 @@ Namespace DAL
                 If False = value Then
                     SetColumnValue(Columns.ModifiedOn, Nothing)
                 ElseIf value And Not ret.HasValue Then
-                    SetColumnValue(Columns.ModifiedOn, CType(New DateTime(1900, 1, 1), DateTime))
+                    SetColumnValue(Columns.ModifiedOn, New DateTime(1900, 1, 1))
                 End If
             End Set
         End Property

@@ -27,7 +27,7 @@ Public Class MatriculaCollection
                 Dim remove As Boolean = False
 
                 ' ColumnName must match a public Matricula property name.
-                Dim pi As System.Reflection.PropertyInfo = TryCast(item.[GetType]().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance), System.Reflection.PropertyInfo)
+                Dim pi As System.Reflection.PropertyInfo = item.[GetType]().GetProperty(w.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                 If pi.CanRead Then
                     Dim val As Object = pi.GetValue(item, Nothing)
                     ' Only Equals is checked. Other comparisons never remove an item.

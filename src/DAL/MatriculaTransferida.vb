@@ -270,7 +270,7 @@ Namespace DAL
                 Else
                     ' Otherwise, set value to something
                     If (value And (Not temp.HasValue)) Then
-                        SetColumnValue(DAL.MatriculaTransferida.Columns.Fk_Matricula, CType(0, Integer))
+                        SetColumnValue(DAL.MatriculaTransferida.Columns.Fk_Matricula, 0)
                     End If
                 End If
             End Set
@@ -310,7 +310,7 @@ Namespace DAL
                 Else
                     ' Otherwise, set value to something
                     If (value And (Not temp.HasValue)) Then
-                        SetColumnValue(DAL.MatriculaTransferida.Columns.Fk_TipologiaEscolaMISI, CType(0, Integer))
+                        SetColumnValue(DAL.MatriculaTransferida.Columns.Fk_TipologiaEscolaMISI, 0)
                     End If
                 End If
             End Set
@@ -344,7 +344,7 @@ Namespace DAL
                 ' comparing dates should check CreatedOnHasValue first.
                 Dim temp As Nullable(Of DateTime) = GetColumnValue(Of Nullable(Of DateTime))(DAL.MatriculaTransferida.Columns.CreatedOn)
                 If temp Is Nothing Then
-                    Return CType(New DateTime(1900, 1, 1), DateTime)
+                    Return New DateTime(1900, 1, 1)
                 Else
                     Return temp
                 End If
@@ -373,7 +373,7 @@ Namespace DAL
                 Else
                     ' Otherwise, set value to something
                     If (value And (Not temp.HasValue)) Then
-                        SetColumnValue(DAL.MatriculaTransferida.Columns.CreatedOn, CType(New DateTime(1900, 1, 1), DateTime))
+                        SetColumnValue(DAL.MatriculaTransferida.Columns.CreatedOn, New DateTime(1900, 1, 1))
                     End If
                 End If
             End Set
@@ -395,7 +395,7 @@ Namespace DAL
                 ' A null ModifiedOn reads as 1900-01-01, the same as for CreatedOn.
                 Dim temp As Nullable(Of DateTime) = GetColumnValue(Of Nullable(Of DateTime))(DAL.MatriculaTransferida.Columns.ModifiedOn)
                 If temp Is Nothing Then
-                    Return CType(New DateTime(1900, 1, 1), DateTime)
+                    Return New DateTime(1900, 1, 1)
                 Else
                     Return temp
                 End If
@@ -423,7 +423,7 @@ Namespace DAL
                 Else
                     ' Otherwise, set value to something
                     If (value And (Not temp.HasValue)) Then
-                        SetColumnValue(DAL.MatriculaTransferida.Columns.ModifiedOn, CType(New DateTime(1900, 1, 1), DateTime))
+                        SetColumnValue(DAL.MatriculaTransferida.Columns.ModifiedOn, New DateTime(1900, 1, 1))
                     End If
                 End If
             End Set

@@ -244,7 +244,7 @@ Namespace DAL
                 If Not value Then
                     SetColumnValue(Columns.Fk_ModuloCurricular, Nothing)
                 ElseIf value And Not originalValue.HasValue Then
-                    SetColumnValue(Columns.Fk_ModuloCurricular, CType(0, Integer))
+                    SetColumnValue(Columns.Fk_ModuloCurricular, 0)
                 End If
             End Set
         End Property
@@ -278,7 +278,7 @@ Namespace DAL
                 If Not value Then
                     SetColumnValue(Columns.Fk_MatrizCurricular, Nothing)
                 ElseIf value And Not originalValue.HasValue Then
-                    SetColumnValue(Columns.Fk_MatrizCurricular, CType(0, Integer))
+                    SetColumnValue(Columns.Fk_MatrizCurricular, 0)
                 End If
             End Set
         End Property

@@ -184,7 +184,7 @@ Namespace DAL
 				If Not value Then
 					SetColumnValue(Columns.Fk_OfertaCurricular, Nothing)
 				ElseIf value And val Is Nothing Then
-				        SetColumnValue(Columns.Fk_OfertaCurricular, CInt(0))
+				        SetColumnValue(Columns.Fk_OfertaCurricular, 0)
 				End If
 			End Set
 		End Property
@@ -218,7 +218,7 @@ Namespace DAL
 				If Not value Then
 					SetColumnValue(Columns.Numero, Nothing)
 				ElseIf value And val Is Nothing Then
-				        SetColumnValue(Columns.Numero, CInt(0))
+				        SetColumnValue(Columns.Numero, 0)
 				End If
 			End Set
 		End Property

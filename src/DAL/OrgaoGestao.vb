@@ -243,7 +243,7 @@ Namespace DAL
                 If Not value Then
                     SetColumnValue(Columns.CodigoDAPP, Nothing)
                 ElseIf value And val Is Nothing Then
-                    SetColumnValue(Columns.CodigoDAPP, CInt(0))
+                    SetColumnValue(Columns.CodigoDAPP, 0)
                 End If
             End Set
         End Property

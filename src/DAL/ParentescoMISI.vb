@@ -245,7 +245,7 @@ Namespace DAL
                 If Not value Then
                     SetColumnValue(Columns.CodPar, Nothing)
                 ElseIf value And val Is Nothing Then
-                    SetColumnValue(Columns.CodPar, CInt(0))
+                    SetColumnValue(Columns.CodPar, 0)
                 End If
             End Set
         End Property
@@ -291,7 +291,7 @@ Namespace DAL
                 If Not value Then
                     SetColumnValue(Columns.IDWinga, Nothing)
                 ElseIf value And val Is Nothing Then
-                    SetColumnValue(Columns.IDWinga, CInt(0))
+                    SetColumnValue(Columns.IDWinga, 0)
                 End If
             End Set
         End Property

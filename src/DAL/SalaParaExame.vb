@@ -258,7 +258,7 @@ Public Class SalaParaExame
             If not value Then
                 SetColumnValue(Columns.Lutacao, Nothing)
             ElseIf value And Not t.HasValue Then
-                SetColumnValue(Columns.Lutacao, Cint(0))
+                SetColumnValue(Columns.Lutacao, 0)
             End If
         End Set
     End Property
@@ -296,7 +296,7 @@ Public Class SalaParaExame
             If not value Then
                 SetColumnValue(Columns.Disponivel, Nothing)
             ElseIf value And Not t.HasValue Then
-                SetColumnValue(Columns.Disponivel, cbool(False))
+                SetColumnValue(Columns.Disponivel, False)
             End If
         End Set
     End Property

@@ -173,7 +173,7 @@ Namespace DAL
 				If Not value Then
 					SetColumnValue(Columns.CodME, Nothing)
 				ElseIf value And Not current.HasValue Then
-					SetColumnValue(Columns.CodME, CInt(0))
+					SetColumnValue(Columns.CodME, 0)
 				End If
 			End Set
 		End Property

@@ -227,7 +227,7 @@ Namespace DAL
 				If Not value Then
 					SetColumnValue(Columns.TipoFalta, Nothing)
 				ElseIf value And Not current.HasValue Then
-					SetColumnValue(Columns.TipoFalta, CInt(0))
+					SetColumnValue(Columns.TipoFalta, 0)
 				End If
 			End Set
 		End Property

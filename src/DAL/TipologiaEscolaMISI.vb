@@ -233,7 +233,7 @@ Namespace DAL
 				If Not value Then
 					SetColumnValue(Columns.CodigoMISI, Nothing)
 				ElseIf value And Not current.HasValue Then
-					SetColumnValue(Columns.CodigoMISI, CType(0, Integer))
+					SetColumnValue(Columns.CodigoMISI, 0)
 				End If
 			End Set
 		End Property
@@ -277,7 +277,7 @@ Namespace DAL
 				ElseIf value And Not current.HasValue Then
 					' True on a NULL column stores the same 1900-01-01 placeholder that the getter
 					' returns.
-					SetColumnValue(Columns.CreatedOn, CType(New DateTime(1900, 1, 1), DateTime))
+					SetColumnValue(Columns.CreatedOn, New DateTime(1900, 1, 1))
 				End If
 			End Set
 		End Property
@@ -319,7 +319,7 @@ Namespace DAL
 				If Not value Then
 					SetColumnValue(Columns.ModifiedOn, Nothing)
 				ElseIf value And Not current.HasValue Then
-					SetColumnValue(Columns.ModifiedOn, CType(New DateTime(1900, 1, 1), DateTime))
+					SetColumnValue(Columns.ModifiedOn, New DateTime(1900, 1, 1))
 				End If
 			End Set
 		End Property

@@ -309,7 +309,7 @@ Public Class DocumentosAluno
 			If Not v Then ' they want to reset
 				SetColumnValue(Columns.Fk_Aluno, Nothing)
 			Else If v And Not existingValue.HasValue Then ' only reset if they DON'T have a value already
-				SetColumnValue(Columns.Fk_Aluno, CType(0, Integer))
+				SetColumnValue(Columns.Fk_Aluno, 0)
 			End If
 		End Set
 	End Property
