@@ -485,15 +485,15 @@ Namespace SubSonic
             Return New [Select](provider, New T().TableSchemaOf.Columns.ToArray())
         End Function
 
-        Public Function Select0() As [Select] Implements ISubSonicRepository.Select
+        Public Function SelectNoColumns() As [Select] Implements ISubSonicRepository.Select
             Return New [Select](provider, New Object() {})
         End Function
 
-        Public Function Select1(ByVal ParamArray columns() As String) As [Select] Implements ISubSonicRepository.Select
+        Public Function SelectColumns(ByVal ParamArray columns() As String) As [Select] Implements ISubSonicRepository.Select
             Return New [Select](provider, columns)
         End Function
 
-        Public Function Select2(ByVal ParamArray aggregates() As Aggregate) As [Select] Implements ISubSonicRepository.Select
+        Public Function SelectAggregates(ByVal ParamArray aggregates() As Aggregate) As [Select] Implements ISubSonicRepository.Select
             Return New [Select](provider, aggregates)
         End Function
 
