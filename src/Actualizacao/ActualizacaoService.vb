@@ -344,8 +344,8 @@ Public Class ActualizacaoService
                 CheckNovasFreguesiasMISI("010121")
                 CriaCampo("Observacoes", "D_FreguesiasMISI", "varchar(255) NULL")
                 ' novas uniões de freguesias
-                Dim txtUnial As UniaoFreguesiasMisi = New UniaoFreguesiasMisi
-                txtUnial.Save()
+                Dim uniaoFreguesias As UniaoFreguesiasMisi = New UniaoFreguesiasMisi
+                uniaoFreguesias.Save()
                 GravaVersaoWeb(1, UltimaVersao)
             End If
 
@@ -777,7 +777,6 @@ Public Class ActualizacaoService
     Public Function DaVersaoBaseDados(ByVal IDEscola As Integer) As Integer
         Dim ds As DataSet, sql As String = ""
         Dim cmd As QueryCommand
-        ds = New DataSet
         ' An aggregate with no GROUP BY always returns one row. A school with no versions
         ' therefore gets 0, not an empty result.
         sql = "SELECT CASE WHEN (MAX(Versao) IS NULL) " & _
@@ -785,7 +784,7 @@ Public Class ActualizacaoService
               "ELSE MAX(CAST(REPLACE(Versao, '.', '') AS INT)) END AS Versao "
         sql += "FROM D_Versao "
         sql += "WHERE (FK_Escola = " & IDEscola & ") "
-        cmd = New QueryCommand(sql, "SubSonicProviderTelsaTra")
+        cmd = New QueryCommand(sql, Databases.SubSonicProviderTelsaTra)
         ds = DataService.GetDataSet(cmd)
         If ds.Tables(0).Rows.Count = 0 Then
             Return 0
@@ -798,13 +797,12 @@ Public Class ActualizacaoService
     Public Function DaVersaoBaseDadosWeb(ByVal IDEscola As Integer) As Integer
         Dim ds As DataSet, sql As String = ""
         Dim cmd As QueryCommand
-        ds = New DataSet
         sql = "SELECT CASE WHEN (MAX(Versao) IS NULL) " & _
               "THEN 0 " & _
               "ELSE MAX(CAST(REPLACE(Versao, '.', '') AS INT)) END AS Versao "
         sql += "FROM D_VersaoWeb "
         sql += "WHERE (FK_Escola = " & IDEscola & ") "
-        cmd = New QueryCommand(sql, "SubSonicProviderTelsaTra")
+        cmd = New QueryCommand(sql, Databases.SubSonicProviderTelsaTra)
         ds = DataService.GetDataSet(cmd)
         If ds.Tables(0).Rows.Count = 0 Then
             Return 0
@@ -822,7 +820,7 @@ Public Class ActualizacaoService
         ' The table is checked in INFORMATION_SCHEMA first, so a database without D_VersaoWeb gets
         ' an answer instead of a query error.
         Dim sqlverifica As String = "SELECT * FROM INFORMATION_SCHEMA.TABLES WHERE (TABLE_TYPE = 'BASE TABLE') AND (TABLE_NAME = 'D_VersaoWeb')"
-        Dim cmdVer As QueryCommand = New QueryCommand(sqlverifica, "SubSonicProviderTelsaTra")
+        Dim cmdVer As QueryCommand = New QueryCommand(sqlverifica, Databases.SubSonicProviderTelsaTra)
         Dim ds As DataSet, sql As String = ""
         Dim cmd As QueryCommand
         Dim dtVerifica As DataTable = DataService.GetDataSet(cmdVer).Tables(0)
@@ -835,7 +833,7 @@ Public Class ActualizacaoService
                   "WHERE FK_Escola = " & IDEscola & _
                   " GROUP BY Versao" & _
                   " ORDER BY MAX(CAST(REPLACE(CASE WHEN (Versao IS NULL) THEN '0' ELSE Versao END, '.', '') AS INT)) DESC" ' por causa da escola inl
-            cmd = New QueryCommand(sql, "SubSonicProviderTelsaTra")
+            cmd = New QueryCommand(sql, Databases.SubSonicProviderTelsaTra)
             Dim dtVersao As DataTable = DataService.GetDataSet(cmd).Tables(0)
             If dtVersao.Rows.Count = 0 Then
                 Return "0.0"
@@ -856,7 +854,7 @@ Public Class ActualizacaoService
               "FROM D_Versao " & _
               "WHERE (Versao = " & Versao & ") AND (FK_Escola = " & IDEscola & ") " & _
               "GROUP BY Versao"
-        cmd = New QueryCommand(sql, "SubSonicProviderTelsaTra")
+        cmd = New QueryCommand(sql, Databases.SubSonicProviderTelsaTra)
         ds = DataService.GetDataSet(cmd)
         ' ds is tested for Nothing before Tables(0) is read.
         If ds Is Nothing Then
@@ -920,14 +918,14 @@ Public Class ActualizacaoService
     ''' </summary>
     Public Shared Sub EscreveLogErro(ByVal Tipo As String, ByVal Erro As String)
         Dim fullMessage As String = ""
-        Dim sMessageUnt As String = ""
+        Dim listMessage As String = ""
         fullMessage = Now & " // " & Tipo & " // " & Erro
-        sMessageUnt = Now & " » " & Tipo & vbCrLf & vbCrLf & Erro
+        listMessage = Now & " » " & Tipo & vbCrLf & vbCrLf & Erro
 
         ' The list entry is added before the event log write, so it is kept even if that write
         ' fails.
         If ListaErrosActualizacaoWeb Is Nothing Then ListaErrosActualizacaoWeb = New List(Of String)
-        ListaErrosActualizacaoWeb.Add(sMessageUnt)
+        ListaErrosActualizacaoWeb.Add(listMessage)
 
         ' Safe write attempt and catch provision
         WriteToEventLog(fullMessage, "TelsaTra_Site")

@@ -121,14 +121,14 @@ Partial Public Class Actualizacoes_Funcoes
     Public Shared Sub CriaSituacaoPresidencialENaoPresidencial()
 
         Dim sql As String
-        Dim dataSet As DataTable
+        Dim dataTable As DataTable
 
         ' Only the 'P' row is checked. When it is missing, all four situations are inserted, even
         ' if some of them already exist.
         sql = "select * from d_situacaomatricula where abreviatura = 'P' and descricao = 'Presencial'"
-        dataSet = GetDataSet(Recorrente, sql).Tables(0)
+        dataTable = GetDataSet(Recorrente, sql).Tables(0)
 
-        If dataSet.Rows.Count = 0 Then
+        If dataTable.Rows.Count = 0 Then
             sql = "insert into d_situacaomatricula (Abreviatura, Descricao) values ('P', 'Presencial'); "
             sql += "insert into d_situacaomatricula (Abreviatura, Descricao) values ('NP', 'Não Presencial'); "
             sql += "insert into d_situacaomatricula (Abreviatura, Descricao) values ('A', 'Auto Proposto'); "

@@ -360,13 +360,9 @@ Namespace Actualizacao
             Dim Query As String
 
             If VerificaExisteCampoTabela(Tabela, Campo) = False Then
-                Dim SQL As String
-
                 Query = "ALTER TABLE " & Tabela & " ADD " & Campo & "  " & Tamanho & " "
 
                 ExecuteSQL(SubSonicHelper.ConnString.SubsonicProviderHelpers.Recorrente, Query)
-
-                SQL = ""
 
                 Select Case Tabela
                     Case "D_EncarregadoEducacao"

@@ -7,7 +7,6 @@ Public Class AtualizacaoAnexosEmailsEnviados
         ' Runs once: when the link table already exists, the copy below is skipped.
         If VerificaExisteTabela("EmailEnviadoAnexoPorEmail") = False Then
             Dim lCmd As String
-            Dim lDB As String
             Dim lDic As New Dictionary(Of String, String)
             lDic("FK_EmailEnviado") = "INT NOT NULL"
             lDic("FK_EmailEnviadoAnexo") = "INT NOT NULL"
@@ -20,8 +19,7 @@ Public Class AtualizacaoAnexosEmailsEnviados
             ' The e-mail tables are in the database named by the Ident connection. The command
             ' runs on the Imagens connection.
             Dim sqlConnBuilder As New SqlClient.SqlConnectionStringBuilder(SubSonicHelper.ConnString.SubsonicProviderHelpers.Ident)
-            lDB = sqlConnBuilder.InitialCatalog
-            lCmd = String.Format(lCmd, lDB)
+            lCmd = String.Format(lCmd, sqlConnBuilder.InitialCatalog)
             Actualizacoes_Funcoes.ExecuteSQL(SubSonicHelper.ConnString.SubsonicProviderHelpers.Imagens, lCmd)
         End If
         ' This must follow the copy, since it drops the columns the copy reads. The rename comes
@@ -38,9 +36,7 @@ Public Class AtualizacaoAnexosEmailsEnviados
         ' Quotes are doubled. Only base tables match, in any schema.
         Dim lCommand As String = "SELECT * FROM INFORMATION_SCHEMA.TABLES WHERE (TABLE_TYPE = 'BASE TABLE') AND (TABLE_NAME = '" & Replace(table, "'", "''") & "')"
 
-        Dim Cnt As Integer = Actualizacoes_Funcoes.GetDataSet(SubSonicHelper.ConnString.SubsonicProviderHelpers.Imagens, lCommand).Tables(0).Rows.Count
-
-        Return Cnt > 0
+        Return Actualizacoes_Funcoes.GetDataSet(SubSonicHelper.ConnString.SubsonicProviderHelpers.Imagens, lCommand).Tables(0).Rows.Count > 0
     End Function
 
     Public Shared Function CriaTabelaSimples(tabela As String, schema As Dictionary(Of String, String), Optional identityName As String = "") As Boolean
