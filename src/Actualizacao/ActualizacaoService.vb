@@ -19,7 +19,7 @@ Public Class ActualizacaoService
     ''' FazActualizacoesWeb replaces it at the start of each call, and EscreveLogErro appends to
     ''' whatever list is current on that thread at that moment.
     ''' </summary>
-    <ThreadStatic()> Private Shared ListaErrosActualizacaoWeb As List(Of String) = New List(Of String)
+    <ThreadStatic()> Private Shared ListaErrosActualizacaoWeb As List(Of String)
 
     ''' <summary>
     ''' Returns True if D_VersaoWeb holds any row whose text equals Versao exactly. No school filter

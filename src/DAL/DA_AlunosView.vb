@@ -29,7 +29,7 @@ Namespace DAL
                     Dim shouldRemove As Boolean = False
                     ' The condition's ColumnName is used as the name of a property on the item, so
                     ' it has to match a readable property name on the class, ignoring case.
-                    Dim _property = item.[GetType]().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.IgnoreCase)
+                    Dim _property = item.[GetType]().GetProperty(_where.ColumnName, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance)
                     If _property.CanRead Then
                         Dim val As Object = _property.GetValue(item, Nothing)
                         Select Case _where.Comparison

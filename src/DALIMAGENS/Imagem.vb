@@ -29,7 +29,7 @@ Public Class ImagemCollection
                 Dim remove As Boolean = False
                 ' ColumnName may name a property of Imagem or one of its columns; case is ignored and
                 ' the column Imagem maps to the property ImagemX.
-                Dim p As PropertyInfo = item.GetType().GetProperty(_where.ColumnName, BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.IgnoreCase)
+                Dim p As PropertyInfo = item.GetType().GetProperty(_where.ColumnName, BindingFlags.IgnoreCase Or BindingFlags.Public Or BindingFlags.Instance)
                 If p Is Nothing AndAlso String.Equals(_where.ColumnName, Imagem.Columns.ImagemX, StringComparison.OrdinalIgnoreCase) Then
                     p = item.GetType().GetProperty("ImagemX")
                 End If
